@@ -1,0 +1,673 @@
+Imports System.Net.Sockets
+Imports System.IO.Ports
+Imports System.Text
+Imports System.Threading
+
+Partial Public Class Form1
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' Sends *IDN? and checks the reply prefix. Then it sends CUSTOM?,row,column for every cell and
+    ''' parses a reply laid out as CUSTOM, two numbers, size, justification, color, data field,
+    ''' units, text. After all cells, CheckObject runs on each initialized cell among the first 57.
+    ''' </summary>
+    Private Sub send_import_command()
+        Dim dbuf As String
+        Dim dval As String
+        Dim i, m As Integer
+        Dim c1, c2, c3, c5, c6, c7, c8 As Integer
+        Dim name, line1, line2, line3, line4 As String
+        Dim Cell As PA900ScreenCell
+        Dim result As Boolean
+        Dim wr_buf() As Byte
+        Dim rd_buf() As Byte
+        Dim numchars As Integer
+
+        Dim timer As New Stopwatch
+        timer.Start()
+        dval = ""
+        dbuf = "*IDN?"
+
+        If overall_status = 0 Then
+            MessageBox.Show("Not Connected", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        ElseIf overall_status = 1 Then
+            send_rs232_line(dbuf)
+            Try
+                dval = SerialPort1.ReadLine
+                If dval.Substring(0, 6) = "DORLETIX" Or dval.Substring(0, 6) = "TORBEVO" Then
+                    ''Recognized instrument. Send Command
+                    NewCells()
+
+                    For Each Cell In Cells
+
+                        dval = ""
+                        send_rs232_line("CUSTOM?," + Cell.Row.ToString + "," + Cell.Column.ToString)
+                        ' Gives the instrument time to answer. ReadLine still blocks for up to the
+                        ' 1000 ms ReadTimeout.
+                        Thread.Sleep(10)
+                        dval = SerialPort1.ReadLine
+                        ' Removing the terminators keeps them out of the text field, which is
+                        ' parsed last without trimming.
+                        dval = dval.Replace(vbNewLine, "")
+                        dval = dval.Replace(vbCr, "")
+
+                        ' An empty reply leaves the cell as NewCells made it and skips parsing.
+                        result = dval.Length > 0
+                        m = 0
+                        ' Runs at most once. It either ends with Exit While after a full parse, or
+                        ' stops when result turns False.
+                        While result
+                            m = 0
+
+                            name = "CUSTOM"
+                            line1 = ""
+                            line2 = ""
+                            line3 = ""
+                            line4 = ""
+
+                            If result Then result = String.Equals(name, ExtractString(dval, m))
+                            If result Then result = ExtractNR1(dval, m, c7)
+                            If result Then result = ExtractNR1(dval, m, c1)
+                            ' A reply that ends right after the second number carries no layout,
+                            ' so the cell is left uninitialized.
+                            If m.Equals(dval.Length) Then result = False
+                            If result Then result = ExtractNR1(dval, m, c2)
+                            If result Then result = ExtractNR1(dval, m, c3)
+                            If result Then line1 = ExtractString(dval, m)
+                            If result Then line2 = ExtractString(dval, m)
+                            ' The units field comes before the text on the wire, so line4 is read
+                            ' before line3.
+                            If result Then line4 = ExtractString(dval, m)
+                            If result Then
+                                If m.Equals(dval.Length) Then
+                                    line3 = ""
+                                Else
+                                    ' Text is kept untrimmed so leading and trailing spaces stay
+                                    ' in the cell. A reply that ends after the units field gives
+                                    ' empty text.
+                                    line3 = ExtractStringNoTrim(dval, m)
+                                End If
+                            End If
+
+                            If result Then
+                                ' Size is 1-based in the reply and 0-based in the enum, so a reply
+                                ' size of 3 is stored as Size value 2.
+                                Cell.ContainedObject.ObjectSize = CType(c2 - 1, DataTypeObject.Size)
+                                Cell.ContainedObject.TextJustification = CType(c3, DataTypeObject.Justification)
+
+                                Dim red, green, blue, blank As Integer
+                                red = 0
+                                green = 0
+                                blue = 0
+                                blank = 0
+
+                                ' Each colon parse overwrites result, and nothing checks it before
+                                ' Exit While, so a color field that fails to parse does not reject
+                                ' the cell.
+                                result = ExtractNR1Colon(line1, red, green)
+                                result = ExtractNR1Colon(line1, red, blue)
+                                result = ExtractNR1Colon(line1, red, blank)
+                                ' The three-argument FromArgb takes red, green and blue, each 0 to
+                                ' 255. A value outside that range throws ArgumentException and
+                                ' ends the import in the Catch.
+                                Cell.ContainedObject.Color = Color.FromArgb(green, blue, blank)
+
+                                ' A non-empty data field makes the cell show live data. The units
+                                ' field must then be numeric, or CType throws and the whole import
+                                ' stops in the Catch.
+                                If Not String.IsNullOrEmpty(line2) Then
+                                    Cell.ContainedObject.DataType = DataTypeObject.DataTypes.Data
+                                    Cell.ContainedObject.ReadData = line2
+                                    Cell.ContainedObject.ShowUnits = CType(line4, Integer)
+                                Else
+                                    Cell.ContainedObject.DataType = DataTypeObject.DataTypes.Text
+                                End If
+                                Cell.ContainedObject.Text = line3
+                                Cell.ContainedObject.isInitialized = True
+
+                                Exit While
+                            End If
+
+                        End While
+                    Next
+
+                    ' 57 cells in all, indexes 0 to 56.
+                    For i = 0 To 56
+                        If Cells(i).ContainedObject.isInitialized Then Cells(i).CheckObject()
+                    Next
+
+                    ' The time covers the identity query as well as every cell query.
+                    MessageBox.Show("Custom Screen Successfully Imported" + Environment.NewLine + (CDbl(timer.ElapsedMilliseconds) / 1000).ToString + "Elapsed Seconds.")
+                Else
+                    MessageBox.Show("Communications failed. Please check connections and settings.")
+                    disconnect()
+                End If
+
+            Catch ex As Exception
+            End Try
+
+        ElseIf overall_status = 2 Then
+            numchars = dbuf.Length
+            If numchars = 0 Then
+                Exit Sub
+            End If
+            ' For ASCII one character is one byte, so numchars + 1 bytes covers the query plus the
+            ' trailing line feed.
+            wr_buf = Encoding.ASCII.GetBytes(dbuf + vbLf)
+            Try
+                enet_socket.GetStream().Write(wr_buf, 0, numchars + 1)
+                Thread.Sleep(10)
+                ' If nothing has arrived after 10 ms, dval stays empty. The Substring below then
+                ' throws, and the Catch reports it and disconnects.
+                If enet_socket.Client.Available Then
+                    ReDim rd_buf(5000)
+                    enet_socket.Client.Receive(rd_buf)
+                    ' The whole 5001-byte buffer is decoded, trailing zero bytes included. Only
+                    ' the leading characters are compared.
+                    dval = New String(System.Text.Encoding.ASCII.GetChars(rd_buf))
+                End If
+
+                If dval.Substring(0, 6) = "DORLETIX" Or dval.Substring(0, 6) = "TORBEVO" Then
+                    ''Recognized instrument. Send Command
+                    NewCells()
+
+                    For Each Cell In Cells
+
+                        dval = ""
+                        wr_buf = Encoding.ASCII.GetBytes("CUSTOM?," + Cell.Row.ToString + "," + Cell.Column.ToString + vbLf)
+                        ' The byte count equals the string length only because every character is
+                        ' ASCII.
+                        enet_socket.GetStream().Write(wr_buf, 0, ("CUSTOM?," + Cell.Row.ToString + "," + Cell.Column.ToString + vbLf).Length)
+
+                        Thread.Sleep(10)
+
+                        ' The two sleeps give 20 ms before Available is checked. With nothing
+                        ' pending, dval stays empty and the cell is skipped.
+                        Thread.Sleep(10)
+                        If enet_socket.Client.Available Then
+                            ReDim rd_buf(10000)
+                            numchars = 0
+                            ' Only the bytes actually received are decoded, so a short reply
+                            ' carries no zero padding.
+                            numchars = enet_socket.Client.Receive(rd_buf)
+                            dval = New String(System.Text.Encoding.ASCII.GetChars(rd_buf, 0, numchars))
+                        End If
+
+                        dval = dval.Replace(vbNewLine, "")
+
+                        result = dval.Length > 0
+                        m = 0
+                        While result
+                            m = 0
+
+                            name = "CUSTOM"
+                            line1 = ""
+                            line2 = ""
+                            line3 = ""
+                            line4 = ""
+
+                            If result Then result = String.Equals(name, ExtractString(dval, m))
+                            If result Then result = ExtractNR1(dval, m, c7)
+                            If result Then result = ExtractNR1(dval, m, c1)
+                            If m.Equals(dval.Length) Then result = False
+                            If result Then result = ExtractNR1(dval, m, c2)
+                            If result Then result = ExtractNR1(dval, m, c3)
+                            If result Then line1 = ExtractString(dval, m)
+                            If result Then line2 = ExtractString(dval, m)
+                            If result Then line4 = ExtractString(dval, m)
+                            If result Then
+                                If m.Equals(dval.Length) Then
+                                    line3 = ""
+                                Else
+                                    line3 = ExtractStringNoTrim(dval, m)
+                                End If
+                            End If
+
+                            If result Then
+                                Cell.ContainedObject.ObjectSize = CType(c2 - 1, DataTypeObject.Size)
+                                Cell.ContainedObject.TextJustification = CType(c3, DataTypeObject.Justification)
+
+                                Dim red, green, blue, blank As Integer
+                                red = 0
+                                green = 0
+                                blue = 0
+                                blank = 0
+
+                                result = ExtractNR1Colon(line1, red, green)
+                                result = ExtractNR1Colon(line1, red, blue)
+                                result = ExtractNR1Colon(line1, red, blank)
+                                Cell.ContainedObject.Color = Color.FromArgb(green, blue, blank)
+
+                                If Not String.IsNullOrEmpty(line2) Then
+                                    Cell.ContainedObject.DataType = DataTypeObject.DataTypes.Data
+                                    Cell.ContainedObject.ReadData = line2
+                                    Cell.ContainedObject.ShowUnits = CType(line4, Integer)
+                                Else
+                                    Cell.ContainedObject.DataType = DataTypeObject.DataTypes.Text
+                                End If
+                                Cell.ContainedObject.Text = line3
+                                Cell.ContainedObject.isInitialized = True
+
+                                Exit While
+                            End If
+
+                        End While
+                    Next
+
+                    For i = 0 To 56
+                        If Cells(i).ContainedObject.isInitialized Then Cells(i).CheckObject()
+                    Next
+
+                    MessageBox.Show("Custom Screen Successfully Imported" + Environment.NewLine + (CDbl(timer.ElapsedMilliseconds) / 1000).ToString + "Elapsed Seconds.")
+                Else
+                    MessageBox.Show("Communications failed. Please check connections and settings.")
+                    disconnect()
+                End If
+            Catch ex As Exception
+                MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                disconnect()
+            End Try
+
+        ElseIf overall_status = 3 Then
+            If dbuf.Length = 0 Then
+                Exit Sub
+            End If
+
+            Try
+                gpib_device.Write(dbuf)
+                ' Reads up to 20000 bytes for the identity reply.
+                dval = gpib_device.ReadString(20000)
+
+                If dval.Substring(0, 6) = "DORLETIX" Or dval.Substring(0, 6) = "TORBEVO" Then
+                    ''Recognized instrument. Send Command
+                    NewCells()
+
+                    For Each Cell In Cells
+
+                        dval = ""
+                        gpib_device.Write("CUSTOM?," + Cell.Row.ToString + "," + Cell.Column.ToString + vbLf)
+                        Thread.Sleep(10)
+
+                        dval = gpib_device.ReadString(20000)
+                        dval = dval.Replace(vbNewLine, "")
+
+                        result = dval.Length > 0
+                        m = 0
+                        While result
+                            m = 0
+
+                            name = "CUSTOM"
+                            line1 = ""
+                            line2 = ""
+                            line3 = ""
+                            line4 = ""
+
+                            If result Then result = String.Equals(name, ExtractString(dval, m))
+                            ' Different variables are used here, but the fields are in the same
+                            ' positions: size is the third number and justification the fourth.
+                            If result Then result = ExtractNR1(dval, m, c5)
+                            If result Then result = ExtractNR1(dval, m, c1)
+                            If m.Equals(dval.Length) Then result = False
+                            If result Then result = ExtractNR1(dval, m, c6)
+                            If result Then result = ExtractNR1(dval, m, c2)
+                            If result Then line1 = ExtractString(dval, m)
+                            If result Then line2 = ExtractString(dval, m)
+                            If result Then line4 = ExtractString(dval, m)
+                            If result Then
+                                If m.Equals(dval.Length) Then
+                                    line3 = ""
+                                Else
+                                    line3 = ExtractStringNoTrim(dval, m)
+                                End If
+                            End If
+
+                            If result Then
+                                Cell.ContainedObject.ObjectSize = CType(c6 - 1, DataTypeObject.Size)
+                                Cell.ContainedObject.TextJustification = CType(c2, DataTypeObject.Justification)
+
+                                Dim red, green, blue, blank As Integer
+                                red = 0
+                                green = 0
+                                blue = 0
+                                blank = 0
+
+                                result = ExtractNR1Colon(line1, red, green)
+                                result = ExtractNR1Colon(line1, red, blue)
+                                result = ExtractNR1Colon(line1, red, blank)
+                                Cell.ContainedObject.Color = Color.FromArgb(green, blue, blank)
+
+                                If Not String.IsNullOrEmpty(line2) Then
+                                    Cell.ContainedObject.DataType = DataTypeObject.DataTypes.Data
+                                    Cell.ContainedObject.ReadData = line2
+                                    Cell.ContainedObject.ShowUnits = CType(line4, Integer)
+                                Else
+                                    Cell.ContainedObject.DataType = DataTypeObject.DataTypes.Text
+                                End If
+                                Cell.ContainedObject.Text = line3
+                                Cell.ContainedObject.isInitialized = True
+
+                                Exit While
+                            End If
+
+                        End While
+                    Next
+
+                    For i = 0 To 56
+                        If Cells(i).ContainedObject.isInitialized Then Cells(i).CheckObject()
+                    Next
+
+                    MessageBox.Show("Custom Screen Successfully Imported" + Environment.NewLine + (CDbl(timer.ElapsedMilliseconds) / 1000).ToString + "Elapsed Seconds.")
+                Else
+                    MessageBox.Show("Communications failed. Please check connections and settings.")
+                    disconnect()
+                End If
+            Catch ex As Exception
+                MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                disconnect()
+            End Try
+
+        ElseIf overall_status = 4 Then
+            dval = ""
+            ' Identity reply chunks are gathered until a read returns no bytes. That happens after
+            ' the 100 ms read timeout set in ButtonImport_Click.
+            send_usb_line(dbuf + vbLf)
+            Try
+                Dim noMoreData As Boolean
+                noMoreData = False
+                While noMoreData = False
+                    Dim rdbuf As Byte() = New Byte(10000) {}
+                    ' The value passed in is overwritten by HidUart_Read with the number of bytes
+                    ' read.
+                    Dim response As UInt32 = CUInt(numchars)
+                    SLAB_CP2110.HidUart_Read(usbdevice, rdbuf, CUInt(10000), response)
+                    numchars = CInt(response)
+                    If numchars > 0 Then
+                        dval = dval + New String(System.Text.Encoding.ASCII.GetChars(rdbuf)) + SerialPort1.NewLine
+                    Else
+                        noMoreData = True
+                    End If
+                End While
+
+                If dval.Substring(0, 6) = "DORLETIX" Or dval.Substring(0, 6) = "TORBEVO" Then
+                    ''Recognized instrument. Send Command
+                    NewCells()
+
+                    For Each Cell In Cells
+
+                        dval = ""
+                        send_usb_line("CUSTOM?," + Cell.Row.ToString + "," + Cell.Column.ToString + vbLf)
+
+                        Thread.Sleep(10)
+                        noMoreData = False
+
+                        ' Reads one byte at a time. It stops at a line feed, at a read that
+                        ' returns nothing within the read timeout, or when the 1001-byte line
+                        ' buffer is full.
+                        If usbdevice <> IntPtr.Zero Then
+                            Dim rdbuf As Byte() = New Byte(1) {}
+                            Dim line_buf As Byte() = New Byte(1000) {}
+                            Dim bytes_read As Integer = 0
+                            Dim i2 As Integer = 0
+                            Do
+                                Dim response As UInt32 = CUInt(numchars)
+                                SLAB_CP2110.HidUart_Read(usbdevice, rdbuf, CUInt(1), response)
+                                numchars = CInt(response)
+                                If numchars <> 0 Then
+                                    line_buf(i2) = rdbuf(0)
+                                    i2 += 1
+                                End If
+                                bytes_read += 1
+                            Loop While rdbuf(0) <> 10 And numchars <> 0 And i2 < line_buf.Length
+                            dval = New String(System.Text.Encoding.ASCII.GetChars(line_buf, 0, bytes_read))
+                        Else
+                            ' With no device handle, the Replace below throws and the Catch
+                            ' reports a connection error.
+                            dval = Nothing
+                        End If
+
+                        dval = dval.Replace(vbNewLine, "")
+
+                        result = dval.Length > 0
+                        m = 0
+                        While result
+                            m = 0
+
+                            name = "CUSTOM"
+                            line1 = ""
+                            line2 = ""
+                            line3 = ""
+                            line4 = ""
+
+                            If result Then result = String.Equals(name, ExtractString(dval, m))
+                            If result Then result = ExtractNR1(dval, m, c7)
+                            If result Then result = ExtractNR1(dval, m, c1)
+                            ' Jumping here leaves result True, so this cell is skipped without
+                            ' failing the import.
+                            If m.Equals(dval.Length) Then GoTo BAILOUT
+                            If result Then result = ExtractNR1(dval, m, c8)
+                            If result Then result = ExtractNR1(dval, m, c2)
+                            If result Then line1 = ExtractString(dval, m)
+                            If result Then line2 = ExtractString(dval, m)
+                            If result Then line4 = ExtractString(dval, m)
+                            If result Then
+                                If m.Equals(dval.Length) Then
+                                    line3 = ""
+                                Else
+                                    line3 = ExtractStringNoTrim(dval, m)
+                                End If
+                            End If
+
+                            If result Then
+                                Cell.ContainedObject.ObjectSize = CType(c8 - 1, DataTypeObject.Size)
+                                Cell.ContainedObject.TextJustification = CType(c2, DataTypeObject.Justification)
+
+                                Dim red, green, blue, blank As Integer
+                                red = 0
+                                green = 0
+                                blue = 0
+                                blank = 0
+
+                                ' The last colon parse sets result, and the check after BAILOUT
+                                ' tests it, so a color field that fails here aborts the USB
+                                ' import.
+                                result = ExtractNR1Colon(line1, red, green)
+                                result = ExtractNR1Colon(line1, red, blue)
+                                result = ExtractNR1Colon(line1, red, blank)
+                                Cell.ContainedObject.Color = Color.FromArgb(green, blue, blank)
+
+                                If Not String.IsNullOrEmpty(line2) Then
+                                    Cell.ContainedObject.DataType = DataTypeObject.DataTypes.Data
+                                    Cell.ContainedObject.ReadData = line2
+                                    Cell.ContainedObject.ShowUnits = CType(line4, Integer)
+                                Else
+                                    Cell.ContainedObject.DataType = DataTypeObject.DataTypes.Text
+                                End If
+                                Cell.ContainedObject.Text = line3
+                                Cell.ContainedObject.isInitialized = True
+
+                                Exit While
+                            End If
+
+                        End While
+BAILOUT:
+
+                        ' Only the USB branch stops on a failed cell. An empty reply also lands
+                        ' here, because result started False.
+                        If result = False Then
+                            MessageBox.Show("Custom Screen Import Failed." + Environment.NewLine + (CDbl(timer.ElapsedMilliseconds) / 1000).ToString + "Elapsed Seconds.")
+                            disconnect()
+                            Exit Sub
+                        End If
+                    Next
+
+                    For i = 0 To 56
+                        If Cells(i).ContainedObject.isInitialized Then Cells(i).CheckObject()
+                    Next
+
+                    MessageBox.Show("Custom Screen Successfully Imported" + Environment.NewLine + (CDbl(timer.ElapsedMilliseconds) / 1000).ToString + "Elapsed Seconds.")
+                Else
+                    MessageBox.Show("Communications failed. Please check connections and settings.")
+                    disconnect()
+                End If
+            Catch ex As Exception
+                MessageBox.Show("An error occured while connecting. Please check your connections.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                disconnect()
+            End Try
+        End If
+
+    End Sub
+
+    ''' <summary>
+    ''' Any previous connection is closed first. The selected link is then opened and overall_status
+    ''' set, so send_import_command takes the matching branch.
+    ''' </summary>
+    Private Sub ButtonImport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonImportFromPA900.Click
+        disconnect()
+
+        If ConnectionType = ConnectionTypes.RS232 Then
+            overall_status = 1
+            SerialPort1.BaudRate = rs232_baud
+            SerialPort1.PortName = rs232_portname
+            ' RTS/CTS flow control. The one-second timeouts bound each ReadLine and write.
+            SerialPort1.Handshake = Handshake.RequestToSend
+            SerialPort1.ReadTimeout = 1000
+            SerialPort1.WriteTimeout = 1000
+            SerialPort1.DtrEnable = True
+
+            SerialPort1.Open()
+
+            send_import_command()
+        ElseIf ConnectionType = ConnectionTypes.ENET Then
+            Dim previous As Cursor = Cursor.Current
+
+            Try
+                Cursor.Current = Cursors.WaitCursor
+                enet_socket = New TcpClient
+
+                enet_socket.Connect(System.Net.IPAddress.Parse(enet_address), 10733)
+                ' Set only after Connect succeeds, so a failed connect leaves the status at 0.
+                overall_status = 2
+
+                send_import_command()
+            Catch ex As Exception
+                MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                overall_status = 0
+            End Try
+
+            Cursor.Current = previous
+
+        ElseIf ConnectionType = ConnectionTypes.GPIB Then
+            Dim previous As Cursor = Cursor.Current
+            Try
+                ' Board 0, primary address gpib_address. CType to Byte throws OverflowException
+                ' above 255, and the Catch handles it. IEEE 488 primary addresses run 0 to 30.
+                gpib_device = New NationalInstruments.NI4882.Device(0, CType(gpib_address, Byte))
+                overall_status = 3
+
+                send_import_command()
+            Catch ex As Exception
+                MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                overall_status = 0
+            End Try
+            Cursor.Current = previous
+        ElseIf ConnectionType = ConnectionTypes.USB Then
+            If usb_dev_str <> "" Then
+                overall_status = 4
+                ' Opens the device at usb_index that matches this vendor and product ID. The
+                ' returned status codes are not checked.
+                SLAB_CP2110.HidUart_Open(usbdevice, CUInt(usb_index), &H10C4, &H8835)
+                ' 115200 baud, 8 data bits, no parity, short stop bit and RTS/CTS flow control.
+                ' These must match the instrument's UART.
+                SLAB_CP2110.HidUart_SetUartConfig(usbdevice, 115200, HID_UART_DATA_BITS.HID_UART_EIGHT_DATA_BITS, HID_UART_PARITY.HID_UART_NO_PARITY, HID_UART_STOP_BITS.HID_UART_SHORT_STOP_BIT, HID_UART_FLOW_CONTROL.HID_UART_RTS_CTS_FLOW_CONTROL)
+                ' 100 ms read and 1000 ms write timeouts. The short read timeout is what ends both
+                ' USB read loops in send_import_command.
+                SLAB_CP2110.HidUart_SetTimeouts(usbdevice, CUInt(100), CUInt(1000))
+
+                send_import_command()
+            Else
+                MessageBox.Show("No USB Device Available/Selected")
+            End If
+        Else
+            MessageBox.Show("Something Broke?")
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' CheckedChanged fires for the button being cleared and for the one being set, so this runs
+    ''' twice per click. The second pass writes the same size, so the result is unchanged.
+    ''' </summary>
+    Private Sub RadioButtonTextSize_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles RadioButtonTextSizeLg.CheckedChanged, RadioButtonTextSizeMedLg.CheckedChanged, RadioButtonTextSizeMedSml.CheckedChanged, RadioButtonTextSizeSml.CheckedChanged
+        ' Only cells that are activated and already initialized are changed. Cells the import
+        ' never filled are left alone.
+        If UpdateInProgress Then Exit Sub
+
+        For Each Cell In Cells
+            If Cell.isActivated Then
+                If Cell.ContainedObject.isInitialized Then
+                    ' Select Case True takes the first Case whose expression is True, which is the
+                    ' checked button of the group.
+                    Select Case True
+                        Case RadioButtonTextSizeSml.Checked
+                            Cell.ContainedObject.ObjectSize = DataTypeObject.Size.Sml
+                        Case RadioButtonTextSizeMedSml.Checked
+                            Cell.ContainedObject.ObjectSize = DataTypeObject.Size.MedSml
+                        Case RadioButtonTextSizeMedLg.Checked
+                            Cell.ContainedObject.ObjectSize = DataTypeObject.Size.MedLg
+                        Case RadioButtonTextSizeLg.Checked
+                            Cell.ContainedObject.ObjectSize = DataTypeObject.Size.Lg
+                    End Select
+                    Cell.CheckObject()
+                End If
+            End If
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Same pattern as the size handler: it runs for both buttons in the change and updates only
+    ''' activated, initialized cells.
+    ''' </summary>
+    Private Sub RadioButtonTextJustification_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles RadioButtonTextJustificationLeft.CheckedChanged, RadioButtonTextJustificationCenter.CheckedChanged, RadioButtonTextJustificationRight.CheckedChanged
+
+        If UpdateInProgress Then Exit Sub
+
+        For Each Cell In Cells
+            If Cell.isActivated Then
+                If Cell.ContainedObject.isInitialized Then
+                    Select Case True
+                        Case RadioButtonTextJustificationLeft.Checked
+                            Cell.ContainedObject.TextJustification = DataTypeObject.Justification.Left
+                        Case RadioButtonTextJustificationCenter.Checked
+                            Cell.ContainedObject.TextJustification = DataTypeObject.Justification.Center
+                        Case RadioButtonTextJustificationRight.Checked
+                            Cell.ContainedObject.TextJustification = DataTypeObject.Justification.Right
+                    End Select
+                    Cell.CheckObject()
+                End If
+            End If
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Switching to Data does not supply a data field or units. It only changes the type before
+    ''' CheckObject.
+    ''' </summary>
+    Private Sub RadioButtonDataTextData_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButtonDataTextData.CheckedChanged, RadioButtonDataTextText.CheckedChanged
+
+        If UpdateInProgress Then Exit Sub
+
+        For Each Cell In Cells
+            If Cell.isActivated Then
+                If Cell.ContainedObject.isInitialized Then
+                    Select Case True
+                        Case RadioButtonDataTextData.Checked
+                            Cell.ContainedObject.DataType = DataTypeObject.DataTypes.Data
+                        Case RadioButtonDataTextText.Checked
+                            Cell.ContainedObject.DataType = DataTypeObject.DataTypes.Text
+                    End Select
+                    Cell.CheckObject()
+                End If
+            End If
+        Next
+    End Sub
+
+End Class
