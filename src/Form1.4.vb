@@ -5,7 +5,6 @@ Partial Public Class Form1
 
 #Region " Screen Editing   "
 
-    Private Const NumOfCells As Integer = 57
 
     ''' <summary>
     ''' Loads one cell's settings into the editing controls. Field 1 to field 4 radio buttons are
