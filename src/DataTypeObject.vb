@@ -28,7 +28,7 @@ Public Class DataTypeObject
         Right = 2
     End Enum
 
-    Public Color As Color
+    Public Color As Color = Color.Gold
     Public DataType As DataTypes
     Public isInitialized As Boolean
     Public ObjectSize As Size = Size.Sml

@@ -14,10 +14,10 @@ Partial Public Class Form1
         HolderCell = New PA900ScreenCell()
         UndoList = New List(Of PA900ScreenCell())
         RedoList = New List(Of PA900ScreenCell())
-        ' CustomColors needs at least 17 entries. Entry 16 starts as black and entries 0 to 15
+        ' The color dialog holds 16 custom colors. Entry 15 starts as black and entries 0 to 14
         ' start as white.
-        CustomColors(16) = 0 'set custom color to black
-        For i = 0 To 15
+        CustomColors(15) = 0 'set custom color to black
+        For i = 0 To 14
             CustomColors(i) = Color.White.ToArgb()    'set all other custom colors to white
         Next
 

@@ -17,6 +17,7 @@ Partial Public Class Form1
         ' Ask for Confirmation if objects will be overwritten.
 
         For i = 0 To 56
+            UpdateInProgress = True
             ' The size of the copied object, not of the destination, decides how many cells the
             ' paste covers and therefore which branch runs.
             If Cells(i).isActivated = True Then
@@ -400,6 +401,7 @@ Partial Public Class Form1
                 End Select
             End If
         Next
+        UpdateInProgress = False
     End Sub
 
     ''' <summary>

@@ -22,7 +22,7 @@ Partial Public Class Form1
             Try
                 ' Blocks until SerialPort1.NewLine arrives or the port's ReadTimeout expires.
                 receivedLine = SerialPort1.ReadLine()
-                If receivedLine.Substring(0, 6) = "DORLETIX" Or receivedLine.Substring(0, 6) = "TORBEVO" Then
+                If receivedLine.Substring(0, 8) = "DORLETIX" Or receivedLine.Substring(0, 7) = "TORBEVO" Then
                     For n As Integer = 0 To 100
                         n += 1
                     Next
@@ -78,7 +78,7 @@ Partial Public Class Form1
                         receivedLine = New String(System.Text.ASCIIEncoding.ASCII.GetChars(recBuffer))
                     End If
 
-                    If receivedLine.Substring(0, 6) = "DORLETIX" Or receivedLine.Substring(0, 6) = "TORBEVO" Then
+                    If receivedLine.Substring(0, 8) = "DORLETIX" Or receivedLine.Substring(0, 7) = "TORBEVO" Then
                         sendBuffer = System.Text.ASCIIEncoding.ASCII.GetBytes("CLRCUSTOM" & vbLf)
                         ' The string length equals the byte count because ASCII encoding yields
                         ' one byte per character, with unmappable characters also taking one byte.
@@ -114,7 +114,7 @@ Partial Public Class Form1
                     gpib_device.Write(transmitString)
                     ' Reads at most 20000 bytes of the reply.
                     receivedLine = gpib_device.ReadString(20000)
-                    If receivedLine.Substring(0, 6) = "DORLETIX" Or receivedLine.Substring(0, 6) = "TORBEVO" Then
+                    If receivedLine.Substring(0, 8) = "DORLETIX" Or receivedLine.Substring(0, 7) = "TORBEVO" Then
                         gpib_device.Write("CLRCUSTOM" & vbLf)
                         For Each TempCell In Cells
                             If TempCell.ContainedObject.isInitialized Then
@@ -154,7 +154,7 @@ Partial Public Class Form1
                         flag = True
                     End If
                 Loop
-                If receivedLine.Substring(0, 6) = "DORLETIX" Or receivedLine.Substring(0, 6) = "TORBEVO" Then
+                If receivedLine.Substring(0, 8) = "DORLETIX" Or receivedLine.Substring(0, 7) = "TORBEVO" Then
                     send_usb_line("CLRCUSTOM" & vbLf)
                     For Each TempCell In Cells
                         If TempCell.ContainedObject.isInitialized Then

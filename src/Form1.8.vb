@@ -34,7 +34,7 @@ Partial Public Class Form1
             send_rs232_line(dbuf)
             Try
                 dval = SerialPort1.ReadLine
-                If dval.Substring(0, 6) = "DORLETIX" Or dval.Substring(0, 6) = "TORBEVO" Then
+                If dval.Substring(0, 8) = "DORLETIX" Or dval.Substring(0, 7) = "TORBEVO" Then
                     ''Recognized instrument. Send Command
                     NewCells()
 
@@ -167,7 +167,7 @@ Partial Public Class Form1
                     dval = New String(System.Text.Encoding.ASCII.GetChars(rd_buf))
                 End If
 
-                If dval.Substring(0, 6) = "DORLETIX" Or dval.Substring(0, 6) = "TORBEVO" Then
+                If dval.Substring(0, 8) = "DORLETIX" Or dval.Substring(0, 7) = "TORBEVO" Then
                     ''Recognized instrument. Send Command
                     NewCells()
 
@@ -278,7 +278,7 @@ Partial Public Class Form1
                 ' Reads up to 20000 bytes for the identity reply.
                 dval = gpib_device.ReadString(20000)
 
-                If dval.Substring(0, 6) = "DORLETIX" Or dval.Substring(0, 6) = "TORBEVO" Then
+                If dval.Substring(0, 8) = "DORLETIX" Or dval.Substring(0, 7) = "TORBEVO" Then
                     ''Recognized instrument. Send Command
                     NewCells()
 
@@ -388,7 +388,7 @@ Partial Public Class Form1
                     End If
                 End While
 
-                If dval.Substring(0, 6) = "DORLETIX" Or dval.Substring(0, 6) = "TORBEVO" Then
+                If dval.Substring(0, 8) = "DORLETIX" Or dval.Substring(0, 7) = "TORBEVO" Then
                     ''Recognized instrument. Send Command
                     NewCells()
 

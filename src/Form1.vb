@@ -44,9 +44,9 @@ Partial Public Class Form1
     Private CommsOptions As PA900_Communications    'communication settings
 
     ''' <summary>
-    ''' VB takes 16 as the upper bound, so this array has 17 entries, indices 0 to 16.
+    ''' VB takes 15 as the upper bound, so this array has the 16 entries the color dialog holds.
     ''' </summary>
-    Dim CustomColors(16) As Int32 'Holds the Custom Colors for the color dialog box
+    Dim CustomColors(15) As Int32 'Holds the Custom Colors for the color dialog box
 
     ''' <summary>
     ''' Nothing until first assigned, so any code that reads it has to allow for that.

@@ -127,7 +127,7 @@ Public Class PA900_Communications
             send_rs232_line(cmd_string)
             Try
                 response = Form1.SerialPort1.ReadLine()
-                If response.Substring(0, 6) = "DORLETIX" Or response.Substring(0, 6) = "TORBEVO" Then
+                If response.Substring(0, 8) = "DORLETIX" Or response.Substring(0, 7) = "TORBEVO" Then
                     MessageBox.Show("Communications passed.")
                     disconnect()
                 Else
@@ -162,7 +162,7 @@ Public Class PA900_Communications
                 Try
                     Form1.gpib_device.Write(cmd_string)
                     response = Form1.gpib_device.ReadString(20000)
-                    If response.Substring(0, 6) = "DORLETIX" Or response.Substring(0, 6) = "TORBEVO" Then
+                    If response.Substring(0, 8) = "DORLETIX" Or response.Substring(0, 7) = "TORBEVO" Then
                         MessageBox.Show("Communications passed.")
                         disconnect()
                     Else
@@ -202,7 +202,7 @@ Public Class PA900_Communications
                 End While
 
 
-                If response.Substring(0, 6) = "DORLETIX" Or response.Substring(0, 6) = "TORBEVO" Then
+                If response.Substring(0, 8) = "DORLETIX" Or response.Substring(0, 7) = "TORBEVO" Then
                     MessageBox.Show("Communications passed.")
                     disconnect()
                 Else
@@ -380,7 +380,7 @@ Public Class PA900_Communications
 
             Form1.enet_socket.Client.Receive(Byte_Array)
             response = System.Text.Encoding.ASCII.GetChars(Byte_Array)
-            If response.Substring(0, 6) = "DORLETIX" Or response.Substring(0, 6) = "TORBEVO" Then
+            If response.Substring(0, 8) = "DORLETIX" Or response.Substring(0, 7) = "TORBEVO" Then
                 MessageBox.Show("Communications passed.")
                 disconnect()
             Else
