@@ -436,6 +436,7 @@ Partial Public Class Form1
         ' The newest entry goes first, and any new edit discards the redo history.
         UndoList.Insert(0, UndoCells.Clone)
         RedoList.Clear()
+        ButtonRedo.Enabled = False
         ButtonUndo.Enabled = True
     End Sub
 
