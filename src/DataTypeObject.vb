@@ -1,6 +1,7 @@
 ''' <summary>
 ''' What a screen cell holds: its size, justification, colour, whether it shows text or live data,
-''' the data path and the text. A new object is an empty Sml cell that is neither text nor data.
+''' the data path and the text. A new object is an empty, gold Sml cell that is neither
+''' text nor data.
 ''' </summary>
 Public Class DataTypeObject
 

@@ -17,6 +17,8 @@ Partial Public Class Form1
         ' Ask for Confirmation if objects will be overwritten.
 
         For i = 0 To 56
+            ' Raised for each cell, since setAllControls lowers it, so that resetAllControls
+            ' emptying the text box leaves the pasted cell's text alone.
             UpdateInProgress = True
             ' The size of the copied object, not of the destination, decides how many cells the
             ' paste covers and therefore which branch runs.

@@ -4,16 +4,24 @@ Imports PA900_Screen_Editor
 ''' <summary>One test for each of the editor's jobs, used through the main window.</summary>
 Public Class EditorJobTests
 
-    ''' <summary>Makes a cell with the wizard: size, justification, colour, Text, text entry.</summary>
-    Friend Shared Sub MakeTextCell(main As Form1, index As Integer, text As String, Optional size As RadioButton = Nothing)
+    ''' <summary>
+    ''' The wizard's first pages for a clicked cell: size Sml, the given justification, the colour
+    ''' as it is, then Data or Text (kind).
+    ''' </summary>
+    Friend Shared Sub BeginWizard(main As Form1, index As Integer, justification As RadioButton, kind As RadioButton)
         Click(main.Cells(index))
-        Choose(If(size, main.RadioButtonTextSizeSml))
+        Choose(main.RadioButtonTextSizeSml)
         main.ButtonTextSizeNext.PerformClick()
-        Choose(main.RadioButtonTextJustificationLeft)
+        Choose(justification)
         main.ButtonTextJustificationNext.PerformClick()
         main.ButtonTextColorNext.PerformClick()
-        Choose(main.RadioButtonDataTextText)
+        Choose(kind)
         main.ButtonDataTextNext.PerformClick()
+    End Sub
+
+    ''' <summary>Makes a left-justified text cell with the wizard.</summary>
+    Friend Shared Sub MakeTextCell(main As Form1, index As Integer, text As String)
+        BeginWizard(main, index, main.RadioButtonTextJustificationLeft, main.RadioButtonDataTextText)
         main.TextBoxTextEntry.Text = text
         main.ButtonTextEntryCreateCell.PerformClick()
     End Sub
@@ -51,14 +59,7 @@ Public Class EditorJobTests
     <Fact>
     Sub Wizard_CreatesATextCell()
         Dim main As Form1 = StartProgram()
-        Click(main.Cells(6))
-        Choose(main.RadioButtonTextSizeSml)
-        main.ButtonTextSizeNext.PerformClick()
-        Choose(main.RadioButtonTextJustificationCenter)
-        main.ButtonTextJustificationNext.PerformClick()
-        main.ButtonTextColorNext.PerformClick()
-        Choose(main.RadioButtonDataTextText)
-        main.ButtonDataTextNext.PerformClick()
+        BeginWizard(main, 6, main.RadioButtonTextJustificationCenter, main.RadioButtonDataTextText)
         main.TextBoxTextEntry.Text = "Hi!"
         main.ButtonTextEntryCreateCell.PerformClick()
 
@@ -79,14 +80,7 @@ Public Class EditorJobTests
     <Fact>
     Sub Wizard_CreatesADataCellWithItsDataPath()
         Dim main As Form1 = StartProgram()
-        Click(main.Cells(9))
-        Choose(main.RadioButtonTextSizeSml)
-        main.ButtonTextSizeNext.PerformClick()
-        Choose(main.RadioButtonTextJustificationLeft)
-        main.ButtonTextJustificationNext.PerformClick()
-        main.ButtonTextColorNext.PerformClick()
-        Choose(main.RadioButtonDataTextData)
-        main.ButtonDataTextNext.PerformClick()
+        BeginWizard(main, 9, main.RadioButtonTextJustificationLeft, main.RadioButtonDataTextData)
         Choose(main.RadioButtonField1Sel4)
         main.ButtonField1Next.PerformClick()
         Choose(main.RadioButtonField2Sel1)

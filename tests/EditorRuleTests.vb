@@ -53,17 +53,7 @@ Public Class EditorRuleTests
     <Fact>
     Sub DataPath_IsBuiltFromTheChosenFieldsAndRebuiltWhenOneChanges()
         Dim main As Form1 = StartProgram()
-        Dim startData As Action(Of Integer) =
-            Sub(index)
-                Click(main.Cells(index))
-                Choose(main.RadioButtonTextSizeSml)
-                main.ButtonTextSizeNext.PerformClick()
-                Choose(main.RadioButtonTextJustificationLeft)
-                main.ButtonTextJustificationNext.PerformClick()
-                main.ButtonTextColorNext.PerformClick()
-                Choose(main.RadioButtonDataTextData)
-                main.ButtonDataTextNext.PerformClick()
-            End Sub
+        Dim startData As Action(Of Integer) = Sub(index) EditorJobTests.BeginWizard(main, index, main.RadioButtonTextJustificationLeft, main.RadioButtonDataTextData)
         startData(5)
         Choose(main.RadioButtonField1Sel1)
         main.ButtonField1Next.PerformClick()

@@ -71,8 +71,8 @@ Friend Module Program
 
     ''' <summary>
     ''' Runs act while each modal dialog that opens is answered by the next of answers; a dialog
-    ''' with no answer left is closed, and any still open after 15 s. Returns what each dialog said (a message box's text, else
-    ''' the dialog's caption).
+    ''' with no answer left is closed, and so is any still open after 15 s. Returns what each
+    ''' dialog said (a message box's text, else the dialog's caption).
     ''' </summary>
     Function Answering(act As Action, ParamArray answers As Action(Of Form)()) As List(Of String)
         Dim said As New List(Of String)
