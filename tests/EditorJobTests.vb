@@ -319,4 +319,21 @@ Public Class EditorJobTests
         Assert.Equal(1, later.gpib_address)
     End Sub
 
+    <Fact>
+    Sub Settings_SavedAtExit_AreReadBackByTheNextStart()
+        Dim run As New PA900_Screen_Editor.My.MySettings()
+        Assert.Equal(0, run.ConnectionType)
+        run.ENET_Address = "127.0.0.1"
+        run.Save()
+
+        Dim nextStart As New PA900_Screen_Editor.My.MySettings()
+        Try
+            Assert.Equal("127.0.0.1", nextStart.ENET_Address)
+            Assert.Equal("1", nextStart.GPIB_Address)
+            Assert.Equal(115200, nextStart.RS232_Baud)
+        Finally
+            nextStart.Reset()
+        End Try
+    End Sub
+
 End Class
