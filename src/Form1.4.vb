@@ -97,6 +97,15 @@ Partial Public Class Form1
 
             RadioButtonDataTextData.Checked = True
 
+            ' The cell's own fields go into holderDef as the wizard builds them (a CH field 2 has
+            ' no field 3), so a field changed afterwards rebuilds only that part of this path.
+            Dim j As Integer = 0
+            holderDef.Field1 = ExtractStringColon(cell.ContainedObject.ReadData, j)
+            holderDef.Field2 = ExtractStringColon(cell.ContainedObject.ReadData, j)
+            holderDef.Field3 = If(holderDef.Field2.Contains("CH"), "", ExtractStringColon(cell.ContainedObject.ReadData, j))
+            holderDef.Field4 = ExtractStringColon(cell.ContainedObject.ReadData, j)
+            holderDef.Field5 = ExtractStringColon(cell.ContainedObject.ReadData, j)
+
             ' Successive calls share i as the read position. Field 1 is always read first and
             ' field 2 second.
             str1 = ExtractStringColon(cell.ContainedObject.ReadData, i)
@@ -120,7 +129,7 @@ Partial Public Class Form1
                 ' "HIPK" and "PK" are whole tokens, not a letter plus a number, so they go
                 ' straight to the field 4 button match. For example "H5" gives H = 5 and "%20"
                 ' gives Percent = 20.
-                If (str4.StartsWith("H") And str4 <> "HIPK") Or str4.StartsWith("%") Or (str4.StartsWith("P") And str4 <> "PK") Then
+                If (str4.StartsWith("H") And str4 <> "HIPK") Or (str4.StartsWith("%") And Not str4.StartsWith("%S")) Or (str4.StartsWith("P") And str4 <> "PK") Then
                     num2 = str4.Substring(1)
                     str4 = str4.First.ToString
 
@@ -136,6 +145,11 @@ Partial Public Class Form1
                         Case "P"
                             NumericUpDownField4P.Value = num2
                     End Select
+                ElseIf str4.StartsWith("%S") Then
+                    num2 = str4.Substring(2)
+                    str4 = str4.Substring(0, 2)
+                    NumericUpDownField4PercentS.Value = num2
+                    NumericUpDownField5EndH.Value = ExtractStringColon(cell.ContainedObject.ReadData, i)
                 End If
 
             Else
@@ -147,7 +161,7 @@ Partial Public Class Form1
                     str3 = ExtractStringColon(cell.ContainedObject.ReadData, i)
                     str4 = ExtractStringColon(cell.ContainedObject.ReadData, i)
 
-                    If (str4.StartsWith("H") And str4 <> "HIPK") Or str4.StartsWith("%") Or (str4.StartsWith("P") And str4 <> "PK") Then
+                    If (str4.StartsWith("H") And str4 <> "HIPK") Or (str4.StartsWith("%") And Not str4.StartsWith("%S")) Or (str4.StartsWith("P") And str4 <> "PK") Then
                         num3 = str4.Substring(1)
                         str4 = str4.First.ToString
 
@@ -162,6 +176,11 @@ Partial Public Class Form1
                             Case "P"
                                 NumericUpDownField4P.Value = num3
                         End Select
+                    ElseIf str4.StartsWith("%S") Then
+                        num3 = str4.Substring(2)
+                        str4 = str4.Substring(0, 2)
+                        NumericUpDownField4PercentS.Value = num3
+                        NumericUpDownField5EndH.Value = ExtractStringColon(cell.ContainedObject.ReadData, i)
                     End If
 
                 Else
@@ -191,6 +210,7 @@ Partial Public Class Form1
 
                         num5 = str4.Substring(2)
                         str4 = str4.Substring(0, 2)
+                        NumericUpDownField4PercentS.Value = num5
                         NumericUpDownField5EndH.Value = ExtractStringColon(cell.ContainedObject.ReadData, i)
                     End If
 

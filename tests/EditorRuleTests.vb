@@ -39,6 +39,7 @@ Public Class EditorRuleTests
         Assert.True(main.RadioButtonField2Sel3.Checked)
         Assert.True(main.RadioButtonField3Sel13.Checked)
         Assert.True(main.RadioButtonField4Sel24.Checked)
+        Assert.Equal(4D, main.NumericUpDownField4PercentS.Value)
         Assert.Equal(12D, main.NumericUpDownField5EndH.Value)
 
         Click(main.Cells(4))
@@ -48,6 +49,26 @@ Public Class EditorRuleTests
         Assert.True(main.RadioButtonField4NONE.Checked)
         Assert.Equal("F", main.TextBoxTextEntry.Text)
         Assert.True(main.Cells.Where(Function(c) c.ContainedObject.isInitialized).All(Function(c) c.ContainedObject.DataType = DataTypeObject.DataTypes.Data))
+    End Sub
+
+    <Fact>
+    Sub DataPath_OfAClickedCell_ChangesOnlyInTheFieldChanged()
+        Dim main As Form1 = EditorJobTests.Loaded(StartProgram(),
+            "C,1,0,1,0,0:0:0,VOLTS:CH2:H3:5,1,V",
+            "C,1,1,1,0,0:0:0,VOLTS:CH2:%S3:5,1,V2")
+
+        Click(main.Cells(1))
+        Choose(main.RadioButtonField1Sel5)
+        Assert.Equal("AMPS:CH2:H3:5", main.Cells(1).ContainedObject.ReadData)
+        Choose(main.RadioButtonField4Sel24)
+        main.NumericUpDownField4PercentS.Value = 4
+        Assert.Equal("AMPS:CH2:%S4:5", main.Cells(1).ContainedObject.ReadData)
+
+        Click(main.Cells(2))
+        Assert.True(main.RadioButtonField2Sel1.Checked)
+        Assert.True(main.RadioButtonField4Sel24.Checked)
+        Assert.Equal(3D, main.NumericUpDownField4PercentS.Value)
+        Assert.Equal(5D, main.NumericUpDownField5EndH.Value)
     End Sub
 
     <Fact>
