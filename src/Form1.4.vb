@@ -138,9 +138,11 @@ Partial Public Class Form1
                             NumericUpDownField4H.Value = num2
                             ' The H and % forms carry one more field, the end harmonic. The P form
                             ' does not.
+                            NumericUpDownField5EndH.Minimum = num2
                             NumericUpDownField5EndH.Value = ExtractStringColon(cell.ContainedObject.ReadData, i)
                         Case "%"
                             NumericUpDownField4Percent.Value = num2
+                            NumericUpDownField5EndH.Minimum = num2
                             NumericUpDownField5EndH.Value = ExtractStringColon(cell.ContainedObject.ReadData, i)
                         Case "P"
                             NumericUpDownField4P.Value = num2
@@ -149,6 +151,7 @@ Partial Public Class Form1
                     num2 = str4.Substring(2)
                     str4 = str4.Substring(0, 2)
                     NumericUpDownField4PercentS.Value = num2
+                    NumericUpDownField5EndH.Minimum = num2
                     NumericUpDownField5EndH.Value = ExtractStringColon(cell.ContainedObject.ReadData, i)
                 End If
 
@@ -169,9 +172,11 @@ Partial Public Class Form1
                         Select Case str4
                             Case "H"
                                 NumericUpDownField4H.Value = num3
+                                NumericUpDownField5EndH.Minimum = num3
                                 NumericUpDownField5EndH.Value = ExtractStringColon(cell.ContainedObject.ReadData, i)
                             Case "%"
                                 NumericUpDownField4Percent.Value = num3
+                                NumericUpDownField5EndH.Minimum = num3
                                 NumericUpDownField5EndH.Value = ExtractStringColon(cell.ContainedObject.ReadData, i)
                             Case "P"
                                 NumericUpDownField4P.Value = num3
@@ -180,6 +185,7 @@ Partial Public Class Form1
                         num3 = str4.Substring(2)
                         str4 = str4.Substring(0, 2)
                         NumericUpDownField4PercentS.Value = num3
+                        NumericUpDownField5EndH.Minimum = num3
                         NumericUpDownField5EndH.Value = ExtractStringColon(cell.ContainedObject.ReadData, i)
                     End If
 
@@ -198,9 +204,11 @@ Partial Public Class Form1
                         Select Case str4
                             Case "H"
                                 NumericUpDownField4H.Value = num4
+                                NumericUpDownField5EndH.Minimum = num4
                                 NumericUpDownField5EndH.Value = ExtractStringColon(cell.ContainedObject.ReadData, i)
                             Case "%"
                                 NumericUpDownField4Percent.Value = num4
+                                NumericUpDownField5EndH.Minimum = num4
                                 NumericUpDownField5EndH.Value = ExtractStringColon(cell.ContainedObject.ReadData, i)
                             Case "P"
                                 NumericUpDownField4P.Value = num4
@@ -211,6 +219,7 @@ Partial Public Class Form1
                         num5 = str4.Substring(2)
                         str4 = str4.Substring(0, 2)
                         NumericUpDownField4PercentS.Value = num5
+                        NumericUpDownField5EndH.Minimum = num5
                         NumericUpDownField5EndH.Value = ExtractStringColon(cell.ContainedObject.ReadData, i)
                     End If
 

@@ -72,6 +72,20 @@ Public Class EditorRuleTests
     End Sub
 
     <Fact>
+    Sub DataPath_OfAClickedCell_TakesItsOwnEndHarmonicWhateverCellCameBefore()
+        Dim main As Form1 = EditorJobTests.Loaded(StartProgram(),
+            "C,1,0,1,0,255:215:0,VOLTS:CH1:H5:7,1,Va",
+            "C,1,1,1,0,255:215:0,VOLTS:CH1:H2:3,1,Vb")
+
+        Click(main.Cells(1))
+        main.ButtonField4Next.PerformClick()
+        Click(main.Cells(2))
+        Assert.Equal(2D, main.NumericUpDownField4H.Value)
+        Assert.Equal(3D, main.NumericUpDownField5EndH.Value)
+        Assert.Equal(2D, main.NumericUpDownField5EndH.Minimum)
+    End Sub
+
+    <Fact>
     Sub DataPath_IsBuiltFromTheChosenFieldsAndRebuiltWhenOneChanges()
         Dim main As Form1 = StartProgram()
         Dim startData As Action(Of Integer) = Sub(index) EditorJobTests.BeginWizard(main, index, main.RadioButtonTextJustificationLeft, main.RadioButtonDataTextData)
