@@ -249,11 +249,12 @@ Partial Public Class Form1
                 ' it is not changed again by a later edit.
                 cell.isActivated = False
                 cell.BackColor = Color.Black
-                resetAllControls()
-                GroupBoxTextSize.BringToFront()
-                GroupBoxGetStarted.Visible = True
             End If
         Next
+        ' The controls are reset once every active cell has taken them.
+        resetAllControls()
+        GroupBoxTextSize.BringToFront()
+        GroupBoxGetStarted.Visible = True
     End Sub
     Private Sub ButtonTextColorPrevious_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonTextColorPrevious.Click
         GroupBoxTextJustification.BringToFront()
@@ -402,9 +403,12 @@ Partial Public Class Form1
                 UpdateDataDef()
                 GroupBoxField3.BringToFront()
             ' No Field2 means the Field3 and Field4 pages are skipped and the wizard goes straight
-            ' to the measurement units page.
+            ' to the measurement units page, so their old values are cleared too.
             Case RadioButtonField2NONE.Checked
                 holderDef.Field2 = ""
+                holderDef.Field3 = ""
+                holderDef.Field4 = ""
+                holderDef.Field5 = ""
                 UpdateDataDef()
                 GroupBoxMeasUnits.BringToFront()
             Case Else

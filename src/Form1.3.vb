@@ -77,9 +77,12 @@ Partial Public Class Form1
                 UpdateDataDef()
                 GroupBoxField4.BringToFront()
 
-            ' NONE skips the Field4 step and goes straight to measurement units.
+            ' NONE skips the Field4 step and goes straight to measurement units, so an old Field4
+            ' and end value are cleared.
             Case RadioButtonField3NONE.Checked
                 holderDef.Field3 = ""
+                holderDef.Field4 = ""
+                holderDef.Field5 = ""
                 UpdateDataDef()
                 GroupBoxMeasUnits.BringToFront()
             Case Else
@@ -233,9 +236,10 @@ Partial Public Class Form1
                 UpdateDataDef()
                 GroupBoxField5.BringToFront()
 
-            ' NONE drops Field4 from the path and goes straight to the units step.
+            ' NONE drops Field4 and its end value from the path and goes straight to the units step.
             Case RadioButtonField4NONE.Checked
                 holderDef.Field4 = ""
+                holderDef.Field5 = ""
                 UpdateDataDef()
                 GroupBoxMeasUnits.BringToFront()
             Case Else

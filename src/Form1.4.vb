@@ -148,10 +148,12 @@ Partial Public Class Form1
                             NumericUpDownField4P.Value = num2
                     End Select
                 ElseIf str4.StartsWith("%S") Then
-                    num2 = str4.Substring(2)
-                    str4 = str4.Substring(0, 2)
-                    NumericUpDownField4PercentS.Value = num2
-                    NumericUpDownField5EndH.Minimum = num2
+                    If str4 <> "%S" Then
+                        num2 = str4.Substring(2)
+                        str4 = str4.Substring(0, 2)
+                        NumericUpDownField4PercentS.Value = num2
+                        NumericUpDownField5EndH.Minimum = num2
+                    End If
                     NumericUpDownField5EndH.Value = ExtractStringColon(cell.ContainedObject.ReadData, i)
                 End If
 
@@ -182,10 +184,12 @@ Partial Public Class Form1
                                 NumericUpDownField4P.Value = num3
                         End Select
                     ElseIf str4.StartsWith("%S") Then
-                        num3 = str4.Substring(2)
-                        str4 = str4.Substring(0, 2)
-                        NumericUpDownField4PercentS.Value = num3
-                        NumericUpDownField5EndH.Minimum = num3
+                        If str4 <> "%S" Then
+                            num3 = str4.Substring(2)
+                            str4 = str4.Substring(0, 2)
+                            NumericUpDownField4PercentS.Value = num3
+                            NumericUpDownField5EndH.Minimum = num3
+                        End If
                         NumericUpDownField5EndH.Value = ExtractStringColon(cell.ContainedObject.ReadData, i)
                     End If
 
@@ -195,7 +199,8 @@ Partial Public Class Form1
 
                     str4 = ExtractStringColon(cell.ContainedObject.ReadData, i)
                     ' Here "%S" is a separate field 4 token. It is kept whole as "%S" so it
-                    ' matches its own button, and it is followed by an end harmonic field.
+                    ' matches its own button, and it is followed by an end harmonic field. A
+                    ' bare "%S" has no start number, so the %S box keeps its value.
                     If (str4.StartsWith("H") And str4 <> "HIPK") Or (str4.StartsWith("%") And Not str4.StartsWith("%S")) Or (str4.StartsWith("P") And str4 <> "PK") Then
 
                         num4 = str4.Substring(1)
@@ -216,10 +221,12 @@ Partial Public Class Form1
 
                     ElseIf str4.StartsWith("%S") Then
 
-                        num5 = str4.Substring(2)
-                        str4 = str4.Substring(0, 2)
-                        NumericUpDownField4PercentS.Value = num5
-                        NumericUpDownField5EndH.Minimum = num5
+                        If str4 <> "%S" Then
+                            num5 = str4.Substring(2)
+                            str4 = str4.Substring(0, 2)
+                            NumericUpDownField4PercentS.Value = num5
+                            NumericUpDownField5EndH.Minimum = num5
+                        End If
                         NumericUpDownField5EndH.Value = ExtractStringColon(cell.ContainedObject.ReadData, i)
                     End If
 

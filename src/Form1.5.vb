@@ -10,7 +10,7 @@ Partial Public Class Form1
 
         If Not keyData = Keys.Up Then GoTo down
         ' Raised before the cell and control changes below, and cleared after setAllControls in
-        ' each move.
+        ' each move, or before the key is consumed when no move is made.
         UpdateInProgress = True
         '-----------------------------------------------------------------
 
@@ -157,6 +157,7 @@ Partial Public Class Form1
         Next
 
         ' Reached when no cell below index 1 moved; Up is still consumed.
+        UpdateInProgress = False
         Return True
 
 down:
@@ -282,6 +283,7 @@ down:
                 End If
             End If
         Next
+        UpdateInProgress = False
         Return True
 
 leftKey:
@@ -364,6 +366,7 @@ leftKey:
                 End If
             End If
         Next
+        UpdateInProgress = False
         Return True
 
 rightKey:
@@ -444,6 +447,7 @@ rightKey:
 
 
         Next
+        UpdateInProgress = False
         Return True
 
 fell:

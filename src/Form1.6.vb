@@ -475,8 +475,14 @@ Partial Public Class Form1
             SerialPort1.WriteTimeout = 1000
             ' DTR is asserted while the port is open.
             SerialPort1.DtrEnable = True
-            SerialPort1.Open()
-            send_export_command()
+            ' A port that is missing or in use fails to open, and no link is made.
+            Try
+                SerialPort1.Open()
+                send_export_command()
+            Catch ex As Exception
+                MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                overall_status = 0
+            End Try
         ElseIf ConnectionType = Form1.ConnectionTypes.ENET Then
             Dim oldc = Windows.Forms.Cursor.Current
             Try
@@ -493,6 +499,7 @@ Partial Public Class Form1
                 send_export_command()
             Catch ex As Exception
                 MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                enet_socket.Close()
                 overall_status = 0
             End Try
             Windows.Forms.Cursor.Current = oldc

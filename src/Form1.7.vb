@@ -52,7 +52,8 @@ Partial Public Class Form1
                     disconnect()
                 End If
             Catch ex As Exception
-
+                MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                disconnect()
             End Try
         ElseIf overall_status = 2 Then
             Dim sendBuffer() As Byte

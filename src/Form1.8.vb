@@ -144,6 +144,8 @@ Partial Public Class Form1
                 End If
 
             Catch ex As Exception
+                MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                disconnect()
             End Try
 
         ElseIf overall_status = 2 Then
@@ -534,9 +536,15 @@ BAILOUT:
             SerialPort1.WriteTimeout = 1000
             SerialPort1.DtrEnable = True
 
-            SerialPort1.Open()
+            ' A port that is missing or in use fails to open, and no link is made.
+            Try
+                SerialPort1.Open()
 
-            send_import_command()
+                send_import_command()
+            Catch ex As Exception
+                MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                overall_status = 0
+            End Try
         ElseIf ConnectionType = ConnectionTypes.ENET Then
             Dim previous As Cursor = Cursor.Current
 
@@ -551,6 +559,7 @@ BAILOUT:
                 send_import_command()
             Catch ex As Exception
                 MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                enet_socket.Close()
                 overall_status = 0
             End Try
 

@@ -218,7 +218,7 @@ Partial Class Form1
         'RadioButtonDataTextText
         '
         Me.RadioButtonDataTextText.AutoSize = True
-        Me.RadioButtonDataTextText.Location = New System.Drawing.Point(18, NumOfCells)
+        Me.RadioButtonDataTextText.Location = New System.Drawing.Point(18, 57)
         Me.RadioButtonDataTextText.Name = "RadioButtonDataTextText"
         Me.RadioButtonDataTextText.Size = New System.Drawing.Size(46, 17)
         Me.RadioButtonDataTextText.TabIndex = 5

@@ -69,10 +69,9 @@ Public Class PA900ScreenCell
             Me.deltax = Math.Abs(Me.downx - e.X)
             Me.deltay = Math.Abs(Me.downy - e.Y)
 
-            ' A drag starts only when the pointer has moved 5 to 7 pixels on either axis since the
-            ' press. The deltas are reset afterwards so the same gesture does not start a second
-            ' drag.
-            If (Me.deltax >= 5 And Me.deltax <= 7) Or (Me.deltay >= 5 And Me.deltay <= 7) Then
+            ' A drag starts once the pointer has moved 5 pixels or more on either axis since the
+            ' press. The deltas are reset afterwards.
+            If Me.deltax >= 5 Or Me.deltay >= 5 Then
                 DragCell()
                 Me.deltax = 0
                 Me.deltay = 0

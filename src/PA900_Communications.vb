@@ -135,6 +135,8 @@ Public Class PA900_Communications
                     disconnect()
                 End If
             Catch ex As Exception
+                MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                disconnect()
             End Try
         ElseIf Form1.overall_status = 2 Then
             Dim WriteBuffer As Byte()
@@ -210,6 +212,8 @@ Public Class PA900_Communications
                     disconnect()
                 End If
             Catch ex As Exception
+                MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                disconnect()
             End Try
         End If
 
@@ -316,9 +320,15 @@ Public Class PA900_Communications
                 Form1.SerialPort1.ReadTimeout = 1000
                 Form1.SerialPort1.WriteTimeout = 1000
                 Form1.SerialPort1.DtrEnable = True
-                Form1.SerialPort1.Open()
+                ' A port that is missing or in use fails to open, and no link is made.
+                Try
+                    Form1.SerialPort1.Open()
 
-                send_command()
+                    send_command()
+                Catch ex As Exception
+                    MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    Form1.overall_status = 0
+                End Try
 
             ElseIf EnetRadioButton.Checked = True Then
                 Dim temp_cursor As Cursor = Cursor.Current
@@ -336,6 +346,7 @@ Public Class PA900_Communications
                     send_command()
                 Catch ex As Exception
                     MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    Form1.enet_socket.Close()
                     Form1.overall_status = 0
                 End Try
                 Cursor.Current = temp_cursor

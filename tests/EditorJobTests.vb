@@ -223,13 +223,20 @@ Public Class EditorJobTests
 
     ''' <summary>Drags a cell with the pointer from one cell to another.</summary>
     Friend Shared Function Drag(from As PA900ScreenCell, onto As PA900ScreenCell, ParamArray answers As Action(Of Form)()) As List(Of String)
+        Return Drag({3, 6}, from, onto, answers)
+    End Function
+
+    ''' <summary>A drag whose first moves go the given pixels to the right of the press.</summary>
+    Friend Shared Function Drag(moves As Integer(), from As PA900ScreenCell, onto As PA900ScreenCell, ParamArray answers As Action(Of Form)()) As List(Of String)
         Return Answering(Sub()
                              Dim start As Point = from.PointToScreen(New Point(10, 12))
-                             Pointer("mousemove", start.X & " " & start.Y, "mousedown 1", "sleep 0.2",
-                                     "mousemove", start.X + 3 & " " & start.Y, "sleep 0.2",
-                                     "mousemove", start.X + 6 & " " & start.Y, "sleep 0.5",
-                                     "mousemove", ScreenPoint(onto, 60, 12), "sleep 0.3",
-                                     "mousemove", ScreenPoint(onto, 62, 12), "sleep 0.5", "mouseup 1")
+                             Dim gesture As New List(Of String) From {"mousemove", start.X & " " & start.Y, "mousedown 1", "sleep 0.2"}
+                             For Each move As Integer In moves
+                                 gesture.AddRange({"mousemove", start.X + move & " " & start.Y, "sleep 0.3"})
+                             Next
+                             gesture.AddRange({"sleep 0.2", "mousemove", ScreenPoint(onto, 60, 12), "sleep 0.3",
+                                               "mousemove", ScreenPoint(onto, 62, 12), "sleep 0.5", "mouseup 1"})
+                             Pointer(gesture.ToArray())
                              Pump(500)
                          End Sub, answers)
     End Function
@@ -245,6 +252,11 @@ Public Class EditorJobTests
         Assert.Equal("Moving", main.Cells(24).ContainedObject.Text)
         Assert.True(main.Cells(24).isActivated)
         Assert.True(main.ButtonUndo.Enabled)
+
+        ' A quick hand's first move is already past 7 pixels.
+        Assert.Empty(Drag({12}, main.Cells(24), main.Cells(30)))
+        Pump(200)
+        Assert.Equal("Moving", main.Cells(30).ContainedObject.Text)
     End Sub
 
     <Fact>

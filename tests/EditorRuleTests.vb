@@ -13,7 +13,8 @@ Public Class EditorRuleTests
             "C,1,0,1,0,0:0:0,VOLTS:CH2:H3:9,1,V",
             "C,1,1,1,0,0:0:0,AMPS:VPA2:pA:P5,0,A",
             "C,1,2,1,0,0:0:0,WATTS:IN:TOTAL:%S4:12,1,W",
-            "C,1,3,1,0,0:0:0,FREQ,0,F")
+            "C,1,3,1,0,0:0:0,FREQ,0,F",
+            "C,2,0,1,0,0:0:0,VOLTS:IN:TOTAL:%S:7,1,V")
 
         Click(main.Cells(1))
         Assert.True(main.RadioButtonField1Sel4.Checked)
@@ -41,6 +42,9 @@ Public Class EditorRuleTests
         Assert.True(main.RadioButtonField4Sel24.Checked)
         Assert.Equal(4D, main.NumericUpDownField4PercentS.Value)
         Assert.Equal(12D, main.NumericUpDownField5EndH.Value)
+        Click(main.Cells(5))
+        Assert.True(main.RadioButtonField4Sel24.Checked)
+        Assert.Equal(7D, main.NumericUpDownField5EndH.Value)
 
         Click(main.Cells(4))
         Assert.True(main.RadioButtonField1Sel1.Checked)
@@ -127,6 +131,34 @@ Public Class EditorRuleTests
     End Sub
 
     <Fact>
+    Sub DataPath_OfANewCell_LeavesOutTheFieldsItsNoneChoicesSkip()
+        Dim main As Form1 = StartProgram()
+        ' Makes a data cell with the wizard: each step is a choice or a page's Next button.
+        Dim make As Func(Of Integer, Object(), String) =
+            Function(index, steps)
+                EditorJobTests.BeginWizard(main, index, main.RadioButtonTextJustificationLeft, main.RadioButtonDataTextData)
+                For Each stepTaken As Object In steps
+                    If TypeOf stepTaken Is RadioButton Then Choose(stepTaken) Else CType(stepTaken, Button).PerformClick()
+                Next
+                Choose(main.RadioButtonShowMeasUnits)
+                main.ButtonMeasUnitsNext.PerformClick()
+                main.ButtonTextEntryCreateCell.PerformClick()
+                Return main.Cells(index).ContainedObject.ReadData
+            End Function
+        Dim harmonics As Object() = {main.RadioButtonField1Sel5, main.ButtonField1Next, main.RadioButtonField2Sel2, main.ButtonField2Next,
+                                     main.RadioButtonField3Sel3, main.ButtonField3Next, main.RadioButtonField4Sel13, main.ButtonField4Next, main.ButtonField5Next}
+        Assert.Equal("AMPS:VPA1:pA:H1:1", make(5, harmonics))
+
+        Assert.Equal("AMPS:VPA1:pA", make(9, {main.RadioButtonField1Sel5, main.ButtonField1Next, main.RadioButtonField2Sel2, main.ButtonField2Next,
+                                              main.RadioButtonField3Sel3, main.ButtonField3Next, main.RadioButtonField4NONE, main.ButtonField4Next}))
+        make(13, harmonics)
+        Assert.Equal("AMPS:VPA1", make(17, {main.RadioButtonField1Sel5, main.ButtonField1Next, main.RadioButtonField2Sel2, main.ButtonField2Next,
+                                            main.RadioButtonField3NONE, main.ButtonField3Next}))
+        make(21, harmonics)
+        Assert.Equal("FREQ", make(25, {main.RadioButtonField1Sel1, main.ButtonField1Next, main.RadioButtonField2NONE, main.ButtonField2Next}))
+    End Sub
+
+    <Fact>
     Sub ArrowKeys_StepOverTheSpanOfAWideCell()
         Dim main As Form1 = EditorJobTests.Loaded(StartProgram(), "C,2,1,2,0,0:0:0,,0,Wide")
         Click(main.Cells(6))
@@ -135,6 +167,20 @@ Public Class EditorRuleTests
         Press(main, Keys.Left)
         Assert.True(main.Cells(6).isActivated)
         Assert.Equal(1, main.Cells.Where(Function(c) c.isActivated).Count())
+    End Sub
+
+    <Fact>
+    Sub ArrowKeys_ThatCannotMove_LeaveTheSelectedCellEditable()
+        Dim main As Form1 = StartProgram()
+        For Each edge As KeyValuePair(Of Integer, Keys) In {New KeyValuePair(Of Integer, Keys)(0, Keys.Up), New KeyValuePair(Of Integer, Keys)(53, Keys.Down),
+                                                            New KeyValuePair(Of Integer, Keys)(5, Keys.Left), New KeyValuePair(Of Integer, Keys)(8, Keys.Right)}
+            EditorJobTests.MakeTextCell(main, edge.Key, "Edge")
+            Click(main.Cells(edge.Key))
+            Press(main, edge.Value)
+            Assert.True(main.Cells(edge.Key).isActivated)
+            main.TextBoxTextEntry.Text = "Edited"
+            Assert.Equal("Edited", main.Cells(edge.Key).ContainedObject.Text)
+        Next
     End Sub
 
     <Fact>

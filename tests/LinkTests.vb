@@ -101,6 +101,36 @@ Public Class LinkTests
     End Sub
 
     <Fact>
+    Sub Rs232_OnAMissingPortOrALoopback_ReportsTheFailureAndClosesTheLink()
+        Dim main As Form1 = EditorJobTests.Loaded(StartProgram(), Layout)
+        Dim screen As String() = Snapshot(main)
+        ' A loopback plug: each command comes back as the reply, too short to name an instrument.
+        Dim loopback As System.Diagnostics.Process = System.Diagnostics.Process.Start("socat", "pty,link=/dev/ttyUSB1,raw,echo=0,ignoreeof exec:cat")
+        Try
+            For Each port As String In {"/dev/ttyUSB7", "/dev/ttyUSB1"}
+                Do Until port = "/dev/ttyUSB7" OrElse File.Exists(port)
+                    Pump(50)
+                Loop
+                Dim dialog As PA900_Communications = Options(main, Sub(d)
+                                                                       d.RS232RadioButton.Checked = True
+                                                                       d.RS232PortBox.Items.Add(port)
+                                                                       d.RS232PortBox.SelectedItem = port
+                                                                   End Sub)
+                Assert.Single(Answering(Sub() dialog.ButtonTest.PerformClick(), Button("OK")))
+                Assert.Equal(Form1.NOT_CONNECTED_STATUS, main.overall_status)
+                dialog.ButtonOK.PerformClick()
+                Assert.Single(Answering(Sub() main.ButtonExportToPA900.PerformClick(), Button("OK")))
+                Assert.Equal(Form1.NOT_CONNECTED_STATUS, main.overall_status)
+                Assert.Single(Answering(Sub() main.ButtonImportFromPA900.PerformClick(), Button("OK")))
+                Assert.Equal(Form1.NOT_CONNECTED_STATUS, main.overall_status)
+                Assert.Equal(screen, Snapshot(main))
+            Next
+        Finally
+            loopback.Kill()
+        End Try
+    End Sub
+
+    <Fact>
     Sub AnotherInstrument_FailsTheIdentityCheckAndGetsNoScreen()
         Dim heard As New List(Of String)
         Dim other As New TcpListener(IPAddress.Parse("127.0.0.3"), 10733)
