@@ -371,7 +371,7 @@ Partial Public Class Form1
         ElseIf overall_status = 4 Then
             dval = ""
             ' Identity reply chunks are gathered until a read returns no bytes. That happens after
-            ' the 100 ms read timeout set in ButtonImport_Click.
+            ' the 100 ms read timeout set in ButtonImportFromPA900_Click.
             send_usb_line(dbuf + vbLf)
             Try
                 Dim noMoreData As Boolean
@@ -523,7 +523,7 @@ BAILOUT:
     ''' Any previous connection is closed first. The selected link is then opened and overall_status
     ''' set, so send_import_command takes the matching branch.
     ''' </summary>
-    Private Sub ButtonImport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonImportFromPA900.Click
+    Private Sub ButtonImportFromPA900_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonImportFromPA900.Click
         disconnect()
 
         If ConnectionType = ConnectionTypes.RS232 Then

@@ -446,7 +446,7 @@ Partial Public Class Form1
     ''' Show is modeless and returns at once. The main form is disabled first so it cannot be used
     ''' while the options window is open, and it stays disabled until something re-enables it.
     ''' </summary>
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonCommsOptions.Click
+    Private Sub ButtonCommsOptions_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonCommsOptions.Click
         ' Show the communication menu
 
         CommsOptions = New PA900_Communications
@@ -459,7 +459,7 @@ Partial Public Class Form1
     ''' Closes any open link first, then opens the one chosen in ConnectionType and sends the export
     ''' over it.
     ''' </summary>
-    Private Sub ConnectButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonExportToPA900.Click
+    Private Sub ButtonExportToPA900_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonExportToPA900.Click
         ' Prepare ConnectionType and send command depending on the communication protocol
 
         'First close any active connection

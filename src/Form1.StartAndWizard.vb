@@ -175,10 +175,10 @@ Partial Public Class Form1
         NewCells()
     End Sub
     ''' <summary>
-    ''' Runs when ButtonChangeColor is clicked. Copying the dialog's CustomColors back keeps any
-    ''' custom colours the user picked for the next time the dialog opens.
+    ''' Copying the dialog's CustomColors back keeps any custom colours the user picked for the
+    ''' next time the dialog opens.
     ''' </summary>
-    Private Sub LabelTextColor_Paint(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonChangeColor.Click
+    Private Sub ButtonChangeColor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonChangeColor.Click
         Dim cd As New ColorDialog With {
             .CustomColors = CustomColors
         }

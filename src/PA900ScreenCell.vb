@@ -63,7 +63,7 @@ Public Class PA900ScreenCell
 
     End Sub
 
-    Private Sub TextBox1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove, CellText.MouseMove
+    Private Sub Me_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove, CellText.MouseMove
 
         If e.Button = Windows.Forms.MouseButtons.Left Then
             Me.deltax = Math.Abs(Me.downx - e.X)

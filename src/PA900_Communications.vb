@@ -219,7 +219,7 @@ Public Class PA900_Communications
 
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub PA900_Communications_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim baud As String
         Dim ports As String() = IO.Ports.SerialPort.GetPortNames()
 
@@ -305,7 +305,7 @@ Public Class PA900_Communications
         disconnect()
     End Sub
 
-    Private Sub ConnectButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonTest.Click
+    Private Sub ButtonTest_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonTest.Click
 
         ' The Test button toggles. With a link already open, a second press only disconnects.
         If Form1.overall_status = 0 Then
