@@ -16,7 +16,7 @@ Partial Public Class Form1
 
         'UP
 
-        For i As Integer = 1 To 56
+        For i As Integer = 1 To NumOfCells - 1
             If Cells(i).isActivated Then
                 If i > 4 Then
                     If i > 8 Then
@@ -168,7 +168,7 @@ down:
 
         'DOWN
 
-        For i As Integer = 0 To 56
+        For i As Integer = 0 To NumOfCells - 1
             ' The loop must return right after a move. The new cell has a higher index, so going
             ' on would find it active and move it again on the same key press.
             If Cells(i).isActivated Then
@@ -186,7 +186,7 @@ down:
                     UpdateInProgress = False
                     Return True
 
-                ElseIf Not (Cells(i).CellType = PA900ScreenCell.CellTypes.BottomCell) And Not (i = 56) Then
+                ElseIf Not (Cells(i).CellType = PA900ScreenCell.CellTypes.BottomCell) And Not (i = NumOfCells - 1) Then
                     ' Objects with ObjectSize below 2 step one row, 4 slots. Larger ones step two
                     ' rows, 8 slots, since they are taken to cover the row below. Example: i = 10
                     ' checks 13, else 14; at ObjectSize 2 it checks 17, else 18.
@@ -294,7 +294,7 @@ leftKey:
 
         'LEFT
 
-        For i As Integer = 1 To 56
+        For i As Integer = 1 To NumOfCells - 1
             If Cells(i).isActivated Then
                 ' Column 0 has nothing to its left; Left there does nothing but still consumes the
                 ' key.
@@ -376,7 +376,7 @@ rightKey:
 
         'RIGHT
 
-        For i As Integer = 1 To 56
+        For i As Integer = 1 To NumOfCells - 1
             If Cells(i).isActivated Then
                 ' A RightCell ends its row; Right there does nothing.
                 If Not Cells(i).CellType = PA900ScreenCell.CellTypes.RightCell Then

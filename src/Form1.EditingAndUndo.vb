@@ -410,8 +410,7 @@ Partial Public Class Form1
 
         resetAllControls()
 
-        ' 56 is the upper bound for 57 cells and must stay equal to NumOfCells - 1.
-        Dim TempUndo(56) As PA900ScreenCell
+        Dim TempUndo(NumOfCells - 1) As PA900ScreenCell
 
         Dim i As Integer
 

@@ -15,9 +15,9 @@ Partial Public Class Form1
         receivedLine = ""
         transmitString = "*IDN?"
 
-        If overall_status = 0 Then
+        If overall_status = NOT_CONNECTED_STATUS Then
             MessageBox.Show("Not Connected", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-        ElseIf overall_status = 1 Then
+        ElseIf overall_status = RS232_CONNECTED_STATUS Then
             send_rs232_line(transmitString)
             Try
                 ' Blocks until SerialPort1.NewLine arrives or the port's ReadTimeout expires.
@@ -55,7 +55,7 @@ Partial Public Class Form1
                 MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 disconnect()
             End Try
-        ElseIf overall_status = 2 Then
+        ElseIf overall_status = ENET_CONNECTED_STATUS Then
             Dim sendBuffer() As Byte
             Dim recBuffer() As Byte
             Dim BuffLen As Integer
@@ -109,7 +109,7 @@ Partial Public Class Form1
                     disconnect()
                 End Try
             End If
-        ElseIf overall_status = 3 Then
+        ElseIf overall_status = GPIB_CONNECTED_STATUS Then
             If transmitString.Length Then
                 Try
                     gpib_device.Write(transmitString)
@@ -135,7 +135,7 @@ Partial Public Class Form1
                 End Try
             End If
 
-        ElseIf overall_status = 4 Then
+        ElseIf overall_status = USB_CONNECTED_STATUS Then
 
             Dim receivedBytes As Integer, flag As Boolean
             receivedLine = ""

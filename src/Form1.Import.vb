@@ -28,9 +28,9 @@ Partial Public Class Form1
         dval = ""
         dbuf = "*IDN?"
 
-        If overall_status = 0 Then
+        If overall_status = NOT_CONNECTED_STATUS Then
             MessageBox.Show("Not Connected", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-        ElseIf overall_status = 1 Then
+        ElseIf overall_status = RS232_CONNECTED_STATUS Then
             send_rs232_line(dbuf)
             Try
                 dval = SerialPort1.ReadLine
@@ -131,8 +131,7 @@ Partial Public Class Form1
                         End While
                     Next
 
-                    ' 57 cells in all, indexes 0 to 56.
-                    For i = 0 To 56
+                    For i = 0 To NumOfCells - 1
                         If Cells(i).ContainedObject.isInitialized Then Cells(i).CheckObject()
                     Next
 
@@ -148,7 +147,7 @@ Partial Public Class Form1
                 disconnect()
             End Try
 
-        ElseIf overall_status = 2 Then
+        ElseIf overall_status = ENET_CONNECTED_STATUS Then
             numchars = dbuf.Length
             If numchars = 0 Then
                 Exit Sub
@@ -256,7 +255,7 @@ Partial Public Class Form1
                         End While
                     Next
 
-                    For i = 0 To 56
+                    For i = 0 To NumOfCells - 1
                         If Cells(i).ContainedObject.isInitialized Then Cells(i).CheckObject()
                     Next
 
@@ -270,7 +269,7 @@ Partial Public Class Form1
                 disconnect()
             End Try
 
-        ElseIf overall_status = 3 Then
+        ElseIf overall_status = GPIB_CONNECTED_STATUS Then
             If dbuf.Length = 0 Then
                 Exit Sub
             End If
@@ -354,7 +353,7 @@ Partial Public Class Form1
                         End While
                     Next
 
-                    For i = 0 To 56
+                    For i = 0 To NumOfCells - 1
                         If Cells(i).ContainedObject.isInitialized Then Cells(i).CheckObject()
                     Next
 
@@ -368,7 +367,7 @@ Partial Public Class Form1
                 disconnect()
             End Try
 
-        ElseIf overall_status = 4 Then
+        ElseIf overall_status = USB_CONNECTED_STATUS Then
             dval = ""
             ' Identity reply chunks are gathered until a read returns no bytes. That happens after
             ' the 100 ms read timeout set in ButtonImportFromPA900_Click.
@@ -502,7 +501,7 @@ BAILOUT:
                         End If
                     Next
 
-                    For i = 0 To 56
+                    For i = 0 To NumOfCells - 1
                         If Cells(i).ContainedObject.isInitialized Then Cells(i).CheckObject()
                     Next
 
@@ -527,7 +526,7 @@ BAILOUT:
         disconnect()
 
         If ConnectionType = ConnectionTypes.RS232 Then
-            overall_status = 1
+            overall_status = RS232_CONNECTED_STATUS
             SerialPort1.BaudRate = rs232_baud
             SerialPort1.PortName = rs232_portname
             ' RTS/CTS flow control. The one-second timeouts bound each ReadLine and write.
@@ -543,7 +542,7 @@ BAILOUT:
                 send_import_command()
             Catch ex As Exception
                 MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                overall_status = 0
+                overall_status = NOT_CONNECTED_STATUS
             End Try
         ElseIf ConnectionType = ConnectionTypes.ENET Then
             Dim previous As Cursor = Cursor.Current
@@ -554,13 +553,13 @@ BAILOUT:
 
                 enet_socket.Connect(System.Net.IPAddress.Parse(enet_address), 10733)
                 ' Set only after Connect succeeds, so a failed connect leaves the status at 0.
-                overall_status = 2
+                overall_status = ENET_CONNECTED_STATUS
 
                 send_import_command()
             Catch ex As Exception
                 MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 enet_socket.Close()
-                overall_status = 0
+                overall_status = NOT_CONNECTED_STATUS
             End Try
 
             Cursor.Current = previous
@@ -571,17 +570,17 @@ BAILOUT:
                 ' Board 0, primary address gpib_address. CType to Byte throws OverflowException
                 ' above 255, and the Catch handles it. IEEE 488 primary addresses run 0 to 30.
                 gpib_device = New NationalInstruments.NI4882.Device(0, CType(gpib_address, Byte))
-                overall_status = 3
+                overall_status = GPIB_CONNECTED_STATUS
 
                 send_import_command()
             Catch ex As Exception
                 MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                overall_status = 0
+                overall_status = NOT_CONNECTED_STATUS
             End Try
             Cursor.Current = previous
         ElseIf ConnectionType = ConnectionTypes.USB Then
             If usb_dev_str <> "" Then
-                overall_status = 4
+                overall_status = USB_CONNECTED_STATUS
                 ' Opens the device at usb_index that matches this vendor and product ID. The
                 ' returned status codes are not checked.
                 SLAB_CP2110.HidUart_Open(usbdevice, CUInt(usb_index), &H10C4, &H8835)

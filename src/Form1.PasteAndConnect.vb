@@ -16,7 +16,7 @@ Partial Public Class Form1
         ' Any object in destination cell that is in the way of another object will be deleted in order to make room.
         ' Ask for Confirmation if objects will be overwritten.
 
-        For i = 0 To 56
+        For i = 0 To NumOfCells - 1
             ' Raised for each cell, since setAllControls lowers it, so that resetAllControls
             ' emptying the text box leaves the pasted cell's text alone.
             UpdateInProgress = True
@@ -421,7 +421,7 @@ Partial Public Class Form1
     ''' ContainedObject fields are saved; selection, cell type and back colour are not.
     ''' </summary>
     Private Sub SaveToUndo()
-        For i = 0 To 56
+        For i = 0 To NumOfCells - 1
             ' A new cell is created for every slot on each call because Array.Clone below copies
             ' only references. Reusing the previous instances would make this snapshot change the
             ' earlier ones already in UndoList.
@@ -466,7 +466,7 @@ Partial Public Class Form1
         disconnect()
         ' disconnect has just reset overall_status to 0, and each branch below sets its own code.
         If ConnectionType = Form1.ConnectionTypes.RS232 Then
-            overall_status = 1
+            overall_status = RS232_CONNECTED_STATUS
             SerialPort1.BaudRate = rs232_baud
             SerialPort1.PortName = rs232_portname
             ' RTS/CTS hardware handshake. Read and write calls time out after 1000 ms.
@@ -481,7 +481,7 @@ Partial Public Class Form1
                 send_export_command()
             Catch ex As Exception
                 MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                overall_status = 0
+                overall_status = NOT_CONNECTED_STATUS
             End Try
         ElseIf ConnectionType = Form1.ConnectionTypes.ENET Then
             Dim oldc = Windows.Forms.Cursor.Current
@@ -495,12 +495,12 @@ Partial Public Class Form1
                 enet_socket.Connect(System.Net.IPAddress.Parse(enet_address), 10733)
                 ' The status becomes 2 only after Connect succeeds. Any failure, including one in
                 ' send_export_command, resets it to 0.
-                overall_status = 2
+                overall_status = ENET_CONNECTED_STATUS
                 send_export_command()
             Catch ex As Exception
                 MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 enet_socket.Close()
-                overall_status = 0
+                overall_status = NOT_CONNECTED_STATUS
             End Try
             Windows.Forms.Cursor.Current = oldc
         ElseIf ConnectionType = Form1.ConnectionTypes.GPIB Then
@@ -508,22 +508,21 @@ Partial Public Class Form1
             Try
                 ' Board index 0, with gpib_address as the primary address.
                 gpib_device = New NationalInstruments.NI4882.Device(0, gpib_address)
-                overall_status = 3
+                overall_status = GPIB_CONNECTED_STATUS
                 send_export_command()
             Catch ex As Exception
                 MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                overall_status = 0
+                overall_status = NOT_CONNECTED_STATUS
             End Try
             Windows.Forms.Cursor.Current = oldc
         ElseIf ConnectionType = Form1.ConnectionTypes.USB Then
             ' An empty usb_dev_str means no device was chosen, and nothing is opened.
             If usb_dev_str <> "" Then
-                overall_status = 4
+                overall_status = USB_CONNECTED_STATUS
                 ' Opens device number usb_index, matched by the given vendor and product IDs.
                 Dim x = SLAB_CP2110.HidUart_Open(usbdevice, usb_index, &H10C4, &H8835)
-                ' 115200 baud. The remaining arguments are the library's codes for data bits,
-                ' parity, stop bits and flow control.
-                SLAB_CP2110.HidUart_SetUartConfig(usbdevice, 115200, 3, 0, 0, 1)
+                ' 115200 baud.
+                SLAB_CP2110.HidUart_SetUartConfig(usbdevice, 115200, HID_UART_DATA_BITS.HID_UART_EIGHT_DATA_BITS, HID_UART_PARITY.HID_UART_NO_PARITY, HID_UART_STOP_BITS.HID_UART_SHORT_STOP_BIT, HID_UART_FLOW_CONTROL.HID_UART_RTS_CTS_FLOW_CONTROL)
                 ' Read timeout 100 ms, write timeout 1000 ms.
                 SLAB_CP2110.HidUart_SetTimeouts(usbdevice, 100, 1000)
                 send_export_command()
@@ -541,15 +540,15 @@ Partial Public Class Form1
     ''' 0, nothing is closed.
     ''' </summary>
     Private Sub disconnect()
-        If overall_status = 1 Then 'RS232
+        If overall_status = RS232_CONNECTED_STATUS Then
             SerialPort1.Close()
-        ElseIf overall_status = 2 Then
+        ElseIf overall_status = ENET_CONNECTED_STATUS Then
             enet_socket.Close()
-        ElseIf overall_status = 3 Then
+        ElseIf overall_status = GPIB_CONNECTED_STATUS Then
             gpib_device.Dispose()
-        ElseIf overall_status = 4 Then
+        ElseIf overall_status = USB_CONNECTED_STATUS Then
             Dim x = SLAB_CP2110.HidUart_Close(usbdevice)
         End If
-        overall_status = 0
+        overall_status = NOT_CONNECTED_STATUS
     End Sub
 End Class

@@ -42,7 +42,7 @@ Partial Public Class Form1
         ' Builds 57 cells. Cell 0 is the header and cells 1 to 56 form a grid of 4 columns by 14
         ' rows. Old cells are removed from the group box first so the replaced controls do not
         ' stay on screen.
-        For i = 0 To 56 Step 1
+        For i = 0 To NumOfCells - 1
             Cells(i) = New PA900ScreenCell()
             Cells(i).CellType = PA900ScreenCell.CellTypes.NormalCell
             Cells(i).CellNumber = i

@@ -598,9 +598,8 @@ Partial Public Class Form1
 
                 If read_is_good Then
                     ' Every cell whose Row and Column match is filled in, and a later line for the
-                    ' same position overwrites an earlier one. The loop assumes Cells holds at
-                    ' least 57 entries.
-                    For x = 0 To 56
+                    ' same position overwrites an earlier one.
+                    For x = 0 To NumOfCells - 1
                         If Cells(x).Row = row And Cells(x).Column = col Then
                             ' Undoes the +1 added when saving.
                             Cells(x).ContainedObject.ObjectSize = sizeOf - 1
@@ -637,7 +636,7 @@ Partial Public Class Form1
             End While
             stream.Close()
             ' CheckObject runs for each loaded cell only after the whole file has been read.
-            For j = 0 To 56
+            For j = 0 To NumOfCells - 1
                 If Cells(j).ContainedObject.isInitialized Then
                     Cells(j).CheckObject()
                 End If

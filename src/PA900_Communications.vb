@@ -4,21 +4,21 @@ Public Class PA900_Communications
     ''' the state, it ends at 0, so calling this again is harmless.
     ''' </summary>
     Private Sub disconnect()
-        If Form1.overall_status = 1 Then
+        If Form1.overall_status = Form1.RS232_CONNECTED_STATUS Then
             Form1.SerialPort1.Close()
-        ElseIf Form1.overall_status = 2 Then
+        ElseIf Form1.overall_status = Form1.ENET_CONNECTED_STATUS Then
             ' The timer is stopped before the socket closes so EnetTimer_Tick cannot poll a closed
             ' socket.
             EnetTimer.Enabled = False
 
             Form1.enet_socket.Close()
-        ElseIf Form1.overall_status = 3 Then
+        ElseIf Form1.overall_status = Form1.GPIB_CONNECTED_STATUS Then
             Form1.gpib_device.Dispose()
-        ElseIf Form1.overall_status = 4 Then
+        ElseIf Form1.overall_status = Form1.USB_CONNECTED_STATUS Then
             SLAB_CP2110.HidUart_Close(Form1.usbdevice)
         End If
 
-        Form1.overall_status = 0
+        Form1.overall_status = Form1.NOT_CONNECTED_STATUS
     End Sub
 
     Private Sub ReEnableForm1FromComms() Handles MyBase.FormClosing
@@ -39,7 +39,7 @@ Public Class PA900_Communications
     Private Sub ButtonOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonOK.Click
         If RS232RadioButton.Checked = True Then
             Form1.ConnectionType = Form1.ConnectionTypes.RS232
-            My.Settings.ConnectionType = 0
+            My.Settings.ConnectionType = Form1.ConnectionTypes.RS232
             Form1.rs232_portname = RS232PortBox.SelectedItem
             My.Settings.RS232_Port = Form1.rs232_portname
             ' Strips the "baud" suffix. For "115200baud", InStr returns 7, so Mid takes 6
@@ -48,19 +48,19 @@ Public Class PA900_Communications
             My.Settings.RS232_Baud = Form1.rs232_baud
         ElseIf EnetRadioButton.Checked = True Then
             Form1.ConnectionType = Form1.ConnectionTypes.ENET
-            My.Settings.ConnectionType = 1
+            My.Settings.ConnectionType = Form1.ConnectionTypes.ENET
             Form1.enet_address = EnetIPAddrBox.Text
             My.Settings.ENET_Address = Form1.enet_address
         ElseIf GPIBRadioButton.Checked = True Then
             Form1.ConnectionType = Form1.ConnectionTypes.GPIB
-            My.Settings.ConnectionType = 2
+            My.Settings.ConnectionType = Form1.ConnectionTypes.GPIB
             Form1.gpib_address = GPIBAddrBox.Value
             My.Settings.GPIB_Address = Form1.gpib_address
         Else
             ' Any state other than the first three options is saved as USB. The stored numbers 0
             ' to 3 follow the order RS232, ENET, GPIB, USB.
             Form1.ConnectionType = Form1.ConnectionTypes.USB
-            My.Settings.ConnectionType = 3
+            My.Settings.ConnectionType = Form1.ConnectionTypes.USB
             Form1.usb_dev_str = ComboBoxUSB.SelectedItem
             My.Settings.USB_DevStr = Form1.usb_dev_str
             Form1.usb_index = ComboBoxUSB.SelectedIndex
@@ -120,10 +120,10 @@ Public Class PA900_Communications
 
         cmd_string = "*IDN?"
 
-        If Form1.overall_status = 0 Then
+        If Form1.overall_status = Form1.NOT_CONNECTED_STATUS Then
             MessageBox.Show("Not Connected", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
-        ElseIf Form1.overall_status = 1 Then
+        ElseIf Form1.overall_status = Form1.RS232_CONNECTED_STATUS Then
             send_rs232_line(cmd_string)
             Try
                 response = Form1.SerialPort1.ReadLine()
@@ -138,7 +138,7 @@ Public Class PA900_Communications
                 MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 disconnect()
             End Try
-        ElseIf Form1.overall_status = 2 Then
+        ElseIf Form1.overall_status = Form1.ENET_CONNECTED_STATUS Then
             Dim WriteBuffer As Byte()
 
             ' The Ethernet reply is not read here. EnetTimer polls the socket every 10 ms and
@@ -159,7 +159,7 @@ Public Class PA900_Communications
                 End Try
             End If
 
-        ElseIf Form1.overall_status = 3 Then
+        ElseIf Form1.overall_status = Form1.GPIB_CONNECTED_STATUS Then
             If cmd_string.Length <> 0 Then
                 Try
                     Form1.gpib_device.Write(cmd_string)
@@ -176,7 +176,7 @@ Public Class PA900_Communications
                     disconnect()
                 End Try
             End If
-        ElseIf Form1.overall_status = 4 Then
+        ElseIf Form1.overall_status = Form1.USB_CONNECTED_STATUS Then
             Dim more_data_to_read As Boolean
             Dim byte_array As Byte()
             Dim actual As Integer
@@ -270,7 +270,7 @@ Public Class PA900_Communications
 
         ' The radio and box changes above each called disconnect(). This makes the dialog always
         ' start with no open link.
-        Form1.overall_status = 0
+        Form1.overall_status = Form1.NOT_CONNECTED_STATUS
     End Sub
 
     ''' <summary>
@@ -308,10 +308,10 @@ Public Class PA900_Communications
     Private Sub ButtonTest_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonTest.Click
 
         ' The Test button toggles. With a link already open, a second press only disconnects.
-        If Form1.overall_status = 0 Then
+        If Form1.overall_status = Form1.NOT_CONNECTED_STATUS Then
 
             If RS232RadioButton.Checked = True Then
-                Form1.overall_status = 1
+                Form1.overall_status = Form1.RS232_CONNECTED_STATUS
                 Form1.SerialPort1.BaudRate = Int32.Parse(Mid(RS232BaudBox.SelectedItem, 1, InStr(RS232BaudBox.SelectedItem, "baud") - 1))
                 Form1.SerialPort1.PortName = RS232PortBox.SelectedItem
                 Form1.SerialPort1.Handshake = IO.Ports.Handshake.RequestToSend
@@ -327,7 +327,7 @@ Public Class PA900_Communications
                     send_command()
                 Catch ex As Exception
                     MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                    Form1.overall_status = 0
+                    Form1.overall_status = Form1.NOT_CONNECTED_STATUS
                 End Try
 
             ElseIf EnetRadioButton.Checked = True Then
@@ -339,7 +339,7 @@ Public Class PA900_Communications
                     ' a wait cursor is shown meanwhile. A bad address makes IPAddress.Parse throw,
                     ' which is caught here and leaves overall_status at 0.
                     Form1.enet_socket.Connect(System.Net.IPAddress.Parse(EnetIPAddrBox.Text), 10733)
-                    Form1.overall_status = 2
+                    Form1.overall_status = Form1.ENET_CONNECTED_STATUS
 
                     EnetTimer.Enabled = True
 
@@ -347,7 +347,7 @@ Public Class PA900_Communications
                 Catch ex As Exception
                     MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Form1.enet_socket.Close()
-                    Form1.overall_status = 0
+                    Form1.overall_status = Form1.NOT_CONNECTED_STATUS
                 End Try
                 Cursor.Current = temp_cursor
             ElseIf GPIBRadioButton.Checked = True Then
@@ -356,19 +356,19 @@ Public Class PA900_Communications
                     ' Board index 0, with the primary address from GPIBAddrBox. Its range of 1 to
                     ' 29 always fits in a Byte.
                     Form1.gpib_device = New NationalInstruments.NI4882.Device(0, Convert.ToByte(GPIBAddrBox.Value))
-                    Form1.overall_status = 3
+                    Form1.overall_status = Form1.GPIB_CONNECTED_STATUS
                     send_command()
                 Catch ex As Exception
                     MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                    Form1.overall_status = 0
+                    Form1.overall_status = Form1.NOT_CONNECTED_STATUS
                 End Try
                 Cursor.Current = temp_cursor
 
             ElseIf RadioButtonUSB.Checked = True Then
                 If Not (ComboBoxUSB.SelectedItem = "") Then
-                    Form1.overall_status = 4
+                    Form1.overall_status = Form1.USB_CONNECTED_STATUS
                     SLAB_CP2110.HidUart_Open(Form1.usbdevice, ComboBoxUSB.SelectedIndex, &H10C4, &H8835)
-                    SLAB_CP2110.HidUart_SetUartConfig(Form1.usbdevice, 115200, 3, 0, 0, 1)
+                    SLAB_CP2110.HidUart_SetUartConfig(Form1.usbdevice, 115200, HID_UART_DATA_BITS.HID_UART_EIGHT_DATA_BITS, HID_UART_PARITY.HID_UART_NO_PARITY, HID_UART_STOP_BITS.HID_UART_SHORT_STOP_BIT, HID_UART_FLOW_CONTROL.HID_UART_RTS_CTS_FLOW_CONTROL)
                     ' Read and write timeouts in milliseconds. The 100 ms read timeout decides how
                     ' long the read loop in send_command waits before it stops.
                     SLAB_CP2110.HidUart_SetTimeouts(Form1.usbdevice, 100, 1000)
@@ -385,7 +385,7 @@ Public Class PA900_Communications
 
     Private Sub EnetTimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EnetTimer.Tick
         Dim response As String
-        If (Form1.overall_status = 2) And Form1.enet_socket.Client.Available Then
+        If (Form1.overall_status = Form1.ENET_CONNECTED_STATUS) And Form1.enet_socket.Client.Available Then
             ' Byte_Array(5000) has 5001 elements. Receive fills only as many bytes as arrived.
             Dim Byte_Array(5000) As Byte
 
