@@ -6,13 +6,11 @@
 Public Class DataTypeObject
 
     ''' <summary>
-    ''' Saved and exported as the value + 1. Small and Medium are the same sizes as Sml and MedSml.
+    ''' Saved and exported as the value + 1.
     ''' </summary>
     Public Enum Size
         Sml = 0
-        Small = 0
         MedSml = 1
-        Medium = 1
         MedLg = 2
         Lg = 3
     End Enum

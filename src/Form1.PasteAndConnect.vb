@@ -27,7 +27,7 @@ Partial Public Class Form1
                 Select Case CutCopyCell.ContainedObject.ObjectSize
                     ' A small object covers only its own cell, so only that cell is checked for
                     ' existing content.
-                    Case DataTypeObject.Size.Small 'Size 0
+                    Case DataTypeObject.Size.Sml 'Size 0
                         If Cells(i).ContainedObject.isInitialized = True Then
                             If MessageBox.Show("Are you sure you want to replace the contents of the destinations cell(s)?", "Overwrite Cell", MessageBoxButtons.OKCancel) = Windows.Forms.DialogResult.OK Then
                                 SaveToUndo()
@@ -73,7 +73,7 @@ Partial Public Class Form1
                             GroupBoxGetStarted.Visible = False
                         End If
                     ' A medium object covers the target cell and the one at i + 1.
-                    Case DataTypeObject.Size.Medium 'Size 1
+                    Case DataTypeObject.Size.MedSml 'Size 1
                         ' A medium paste into a right-hand cell is skipped without any message.
                         If Cells(i).CellType <> PA900ScreenCell.CellTypes.RightCell Then
                             ' Header cells never take this two-cell path. They fall to the Else
@@ -246,7 +246,7 @@ Partial Public Class Form1
                                 End If
                             End If
                         End If
-                    ' Any size other than Small or Medium is handled as size 2, which covers i, i
+                    ' Any size other than Sml or MedSml is handled as size 2, which covers i, i
                     ' + 1, i + 4 and i + 5.
                     Case Else 'Size 2
                         ' Right, bottom and header cells are kept out of the four-cell placement.
