@@ -89,10 +89,10 @@ Partial Public Class Form1
         If cell.ContainedObject.DataType = DataTypeObject.DataTypes.Data Then
 
             Dim i As Integer = 0
-            Dim str1 As String = ""
-            Dim str2 As String = ""
-            Dim str3 As String = ""
-            Dim str4 As String = ""
+            Dim field1 As String = ""
+            Dim field2 As String = ""
+            Dim field3 As String = ""
+            Dim field4 As String = ""
 
 
             RadioButtonDataTextData.Checked = True
@@ -108,124 +108,121 @@ Partial Public Class Form1
 
             ' Successive calls share i as the read position. Field 1 is always read first and
             ' field 2 second.
-            str1 = ExtractStringColon(cell.ContainedObject.ReadData, i)
-            str2 = ExtractStringColon(cell.ContainedObject.ReadData, i)
-            Dim num2 As Decimal
-            Dim num3 As Decimal
-            Dim num4 As Decimal
-            Dim num5 As Decimal
+            field1 = ExtractStringColon(cell.ContainedObject.ReadData, i)
+            field2 = ExtractStringColon(cell.ContainedObject.ReadData, i)
+            Dim startNumber As Decimal
 
             ' A field 2 of the form "CH3" puts 3 in the channel box and leaves "CH" to match the
-            ' radio button. This branch reads no field 3, so str3 stays empty and NONE is chosen
+            ' radio button. This branch reads no field 3, so field3 stays empty and NONE is chosen
             ' for it.
-            If str2.Contains("CH") Then
+            If field2.Contains("CH") Then
                 ' The Value assignments from strings convert implicitly. A non-numeric suffix
                 ' throws InvalidCastException, and a number outside the box's Minimum and Maximum
                 ' throws ArgumentOutOfRangeException.
-                NumericUpDownField2CH.Value = str2.Substring(2)
-                str2 = "CH"
+                NumericUpDownField2CH.Value = field2.Substring(2)
+                field2 = "CH"
 
-                str4 = ExtractStringColon(cell.ContainedObject.ReadData, i)
+                field4 = ExtractStringColon(cell.ContainedObject.ReadData, i)
                 ' "HIPK" and "PK" are whole tokens, not a letter plus a number, so they go
                 ' straight to the field 4 button match. For example "H5" gives H = 5 and "%20"
                 ' gives Percent = 20.
-                If (str4.StartsWith("H") And str4 <> "HIPK") Or (str4.StartsWith("%") And Not str4.StartsWith("%S")) Or (str4.StartsWith("P") And str4 <> "PK") Then
-                    num2 = str4.Substring(1)
-                    str4 = str4.First.ToString
+                If (field4.StartsWith("H") And field4 <> "HIPK") Or (field4.StartsWith("%") And Not field4.StartsWith("%S")) Or (field4.StartsWith("P") And field4 <> "PK") Then
+                    startNumber = field4.Substring(1)
+                    field4 = field4.First.ToString
 
-                    Select Case str4
+                    Select Case field4
                         Case "H"
-                            NumericUpDownField4H.Value = num2
+                            NumericUpDownField4H.Value = startNumber
                             ' The H and % forms carry one more field, the end harmonic. The P form
                             ' does not.
-                            NumericUpDownField5EndH.Minimum = num2
+                            NumericUpDownField5EndH.Minimum = startNumber
                             NumericUpDownField5EndH.Value = ExtractStringColon(cell.ContainedObject.ReadData, i)
                         Case "%"
-                            NumericUpDownField4Percent.Value = num2
-                            NumericUpDownField5EndH.Minimum = num2
+                            NumericUpDownField4Percent.Value = startNumber
+                            NumericUpDownField5EndH.Minimum = startNumber
                             NumericUpDownField5EndH.Value = ExtractStringColon(cell.ContainedObject.ReadData, i)
                         Case "P"
-                            NumericUpDownField4P.Value = num2
+                            NumericUpDownField4P.Value = startNumber
                     End Select
-                ElseIf str4.StartsWith("%S") Then
-                    If str4 <> "%S" Then
-                        num2 = str4.Substring(2)
-                        str4 = str4.Substring(0, 2)
-                        NumericUpDownField4PercentS.Value = num2
-                        NumericUpDownField5EndH.Minimum = num2
+                ElseIf field4.StartsWith("%S") Then
+                    If field4 <> "%S" Then
+                        startNumber = field4.Substring(2)
+                        field4 = field4.Substring(0, 2)
+                        NumericUpDownField4PercentS.Value = startNumber
+                        NumericUpDownField5EndH.Minimum = startNumber
                     End If
                     NumericUpDownField5EndH.Value = ExtractStringColon(cell.ContainedObject.ReadData, i)
                 End If
 
             Else
                 ' A field 2 of "VPA2" puts 2 in the A box. Field 3 and field 4 follow.
-                If str2.StartsWith("VPA") Then
-                    NumericUpDownField2A.Value = str2.Substring(3)
-                    str2 = "VPA"
+                If field2.StartsWith("VPA") Then
+                    NumericUpDownField2A.Value = field2.Substring(3)
+                    field2 = "VPA"
 
-                    str3 = ExtractStringColon(cell.ContainedObject.ReadData, i)
-                    str4 = ExtractStringColon(cell.ContainedObject.ReadData, i)
+                    field3 = ExtractStringColon(cell.ContainedObject.ReadData, i)
+                    field4 = ExtractStringColon(cell.ContainedObject.ReadData, i)
 
-                    If (str4.StartsWith("H") And str4 <> "HIPK") Or (str4.StartsWith("%") And Not str4.StartsWith("%S")) Or (str4.StartsWith("P") And str4 <> "PK") Then
-                        num3 = str4.Substring(1)
-                        str4 = str4.First.ToString
+                    If (field4.StartsWith("H") And field4 <> "HIPK") Or (field4.StartsWith("%") And Not field4.StartsWith("%S")) Or (field4.StartsWith("P") And field4 <> "PK") Then
+                        startNumber = field4.Substring(1)
+                        field4 = field4.First.ToString
 
 
-                        Select Case str4
+                        Select Case field4
                             Case "H"
-                                NumericUpDownField4H.Value = num3
-                                NumericUpDownField5EndH.Minimum = num3
+                                NumericUpDownField4H.Value = startNumber
+                                NumericUpDownField5EndH.Minimum = startNumber
                                 NumericUpDownField5EndH.Value = ExtractStringColon(cell.ContainedObject.ReadData, i)
                             Case "%"
-                                NumericUpDownField4Percent.Value = num3
-                                NumericUpDownField5EndH.Minimum = num3
+                                NumericUpDownField4Percent.Value = startNumber
+                                NumericUpDownField5EndH.Minimum = startNumber
                                 NumericUpDownField5EndH.Value = ExtractStringColon(cell.ContainedObject.ReadData, i)
                             Case "P"
-                                NumericUpDownField4P.Value = num3
+                                NumericUpDownField4P.Value = startNumber
                         End Select
-                    ElseIf str4.StartsWith("%S") Then
-                        If str4 <> "%S" Then
-                            num3 = str4.Substring(2)
-                            str4 = str4.Substring(0, 2)
-                            NumericUpDownField4PercentS.Value = num3
-                            NumericUpDownField5EndH.Minimum = num3
+                    ElseIf field4.StartsWith("%S") Then
+                        If field4 <> "%S" Then
+                            startNumber = field4.Substring(2)
+                            field4 = field4.Substring(0, 2)
+                            NumericUpDownField4PercentS.Value = startNumber
+                            NumericUpDownField5EndH.Minimum = startNumber
                         End If
                         NumericUpDownField5EndH.Value = ExtractStringColon(cell.ContainedObject.ReadData, i)
                     End If
 
                 Else
 
-                    str3 = ExtractStringColon(cell.ContainedObject.ReadData, i)
+                    field3 = ExtractStringColon(cell.ContainedObject.ReadData, i)
 
-                    str4 = ExtractStringColon(cell.ContainedObject.ReadData, i)
+                    field4 = ExtractStringColon(cell.ContainedObject.ReadData, i)
                     ' Here "%S" is a separate field 4 token. It is kept whole as "%S" so it
                     ' matches its own button, and it is followed by an end harmonic field. A
                     ' bare "%S" has no start number, so the %S box keeps its value.
-                    If (str4.StartsWith("H") And str4 <> "HIPK") Or (str4.StartsWith("%") And Not str4.StartsWith("%S")) Or (str4.StartsWith("P") And str4 <> "PK") Then
+                    If (field4.StartsWith("H") And field4 <> "HIPK") Or (field4.StartsWith("%") And Not field4.StartsWith("%S")) Or (field4.StartsWith("P") And field4 <> "PK") Then
 
-                        num4 = str4.Substring(1)
-                        str4 = str4.First.ToString
+                        startNumber = field4.Substring(1)
+                        field4 = field4.First.ToString
 
-                        Select Case str4
+                        Select Case field4
                             Case "H"
-                                NumericUpDownField4H.Value = num4
-                                NumericUpDownField5EndH.Minimum = num4
+                                NumericUpDownField4H.Value = startNumber
+                                NumericUpDownField5EndH.Minimum = startNumber
                                 NumericUpDownField5EndH.Value = ExtractStringColon(cell.ContainedObject.ReadData, i)
                             Case "%"
-                                NumericUpDownField4Percent.Value = num4
-                                NumericUpDownField5EndH.Minimum = num4
+                                NumericUpDownField4Percent.Value = startNumber
+                                NumericUpDownField5EndH.Minimum = startNumber
                                 NumericUpDownField5EndH.Value = ExtractStringColon(cell.ContainedObject.ReadData, i)
                             Case "P"
-                                NumericUpDownField4P.Value = num4
+                                NumericUpDownField4P.Value = startNumber
                         End Select
 
-                    ElseIf str4.StartsWith("%S") Then
+                    ElseIf field4.StartsWith("%S") Then
 
-                        If str4 <> "%S" Then
-                            num5 = str4.Substring(2)
-                            str4 = str4.Substring(0, 2)
-                            NumericUpDownField4PercentS.Value = num5
-                            NumericUpDownField5EndH.Minimum = num5
+                        If field4 <> "%S" Then
+                            startNumber = field4.Substring(2)
+                            field4 = field4.Substring(0, 2)
+                            NumericUpDownField4PercentS.Value = startNumber
+                            NumericUpDownField5EndH.Minimum = startNumber
                         End If
                         NumericUpDownField5EndH.Value = ExtractStringColon(cell.ContainedObject.ReadData, i)
                     End If
@@ -235,13 +232,13 @@ Partial Public Class Form1
 
             ' Checking NONE before the loops lets the loops uncheck it again. The same checks are
             ' repeated after the loops so that NONE wins.
-            If str2 = "" Then
+            If field2 = "" Then
                 RadioButtonField2NONE.Checked = True
             End If
-            If str3 = "" Then
+            If field3 = "" Then
                 RadioButtonField3NONE.Checked = True
             End If
-            If str4 = "" Then
+            If field4 = "" Then
                 RadioButtonField4NONE.Checked = True
             End If
 
@@ -250,32 +247,32 @@ Partial Public Class Form1
             ' NONE buttons.
             For Each ctl As Control In GroupBoxField1.Controls
                 If TypeOf ctl Is RadioButton Then
-                    TryCast(ctl, RadioButton).Checked = ctl.Text = str1
+                    TryCast(ctl, RadioButton).Checked = ctl.Text = field1
                 End If
             Next
             For Each ctl As Control In GroupBoxField2.Controls
                 If TypeOf ctl Is RadioButton Then
-                    TryCast(ctl, RadioButton).Checked = ctl.Text = str2
+                    TryCast(ctl, RadioButton).Checked = ctl.Text = field2
                 End If
             Next
             For Each ctl As Control In GroupBoxField3.Controls
                 If TypeOf ctl Is RadioButton Then
-                    TryCast(ctl, RadioButton).Checked = ctl.Text = str3
+                    TryCast(ctl, RadioButton).Checked = ctl.Text = field3
                 End If
             Next
             For Each ctl As Control In GroupBoxField4.Controls
                 If TypeOf ctl Is RadioButton Then
-                    TryCast(ctl, RadioButton).Checked = ctl.Text = str4
+                    TryCast(ctl, RadioButton).Checked = ctl.Text = field4
                 End If
             Next
 
-            If str2 = "" Then
+            If field2 = "" Then
                 RadioButtonField2NONE.Checked = True
             End If
-            If str3 = "" Then
+            If field3 = "" Then
                 RadioButtonField3NONE.Checked = True
             End If
-            If str4 = "" Then
+            If field4 = "" Then
                 RadioButtonField4NONE.Checked = True
             End If
 

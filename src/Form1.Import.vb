@@ -12,11 +12,11 @@ Partial Public Class Form1
     ''' units, text. After all cells, CheckObject runs on each initialized cell among the first 57.
     ''' </summary>
     Private Sub send_import_command()
-        Dim dbuf As String
-        Dim dval As String
-        Dim i, m As Integer
-        Dim c1, c2, c3, c5, c6, c7, c8 As Integer
-        Dim name, line1, line2, line3, line4 As String
+        Dim transmitString As String
+        Dim receivedLine As String
+        Dim i, start_position As Integer
+        Dim row, column, cellSize, justification As Integer
+        Dim name, colorString, dataPath, cellText, showUnits As String
         Dim Cell As PA900ScreenCell
         Dim result As Boolean
         Dim wr_buf() As Byte
@@ -25,104 +25,103 @@ Partial Public Class Form1
 
         Dim timer As New Stopwatch
         timer.Start()
-        dval = ""
-        dbuf = "*IDN?"
+        receivedLine = ""
+        transmitString = "*IDN?"
 
         If overall_status = NOT_CONNECTED_STATUS Then
             MessageBox.Show("Not Connected", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         ElseIf overall_status = RS232_CONNECTED_STATUS Then
-            send_rs232_line(dbuf)
+            send_rs232_line(transmitString)
             Try
-                dval = SerialPort1.ReadLine
-                If dval.Substring(0, 8) = "DORLETIX" Or dval.Substring(0, 7) = "TORBEVO" Then
+                receivedLine = SerialPort1.ReadLine
+                If receivedLine.Substring(0, 8) = "DORLETIX" Or receivedLine.Substring(0, 7) = "TORBEVO" Then
                     ''Recognized instrument. Send Command
                     NewCells()
 
                     For Each Cell In Cells
 
-                        dval = ""
+                        receivedLine = ""
                         send_rs232_line("CUSTOM?," + Cell.Row.ToString + "," + Cell.Column.ToString)
                         ' Gives the instrument time to answer. ReadLine still blocks for up to the
                         ' 1000 ms ReadTimeout.
                         Thread.Sleep(10)
-                        dval = SerialPort1.ReadLine
+                        receivedLine = SerialPort1.ReadLine
                         ' Removing the terminators keeps them out of the text field, which is
                         ' parsed last without trimming.
-                        dval = dval.Replace(vbNewLine, "")
-                        dval = dval.Replace(vbCr, "")
+                        receivedLine = receivedLine.Replace(vbNewLine, "")
+                        receivedLine = receivedLine.Replace(vbCr, "")
 
                         ' An empty reply leaves the cell as NewCells made it and skips parsing.
-                        result = dval.Length > 0
-                        m = 0
+                        result = receivedLine.Length > 0
+                        start_position = 0
                         ' Runs at most once. It either ends with Exit While after a full parse, or
                         ' stops when result turns False.
                         While result
-                            m = 0
+                            start_position = 0
 
                             name = "CUSTOM"
-                            line1 = ""
-                            line2 = ""
-                            line3 = ""
-                            line4 = ""
+                            colorString = ""
+                            dataPath = ""
+                            cellText = ""
+                            showUnits = ""
 
-                            If result Then result = String.Equals(name, ExtractString(dval, m))
-                            If result Then result = ExtractNR1(dval, m, c7)
-                            If result Then result = ExtractNR1(dval, m, c1)
+                            If result Then result = String.Equals(name, ExtractString(receivedLine, start_position))
+                            If result Then result = ExtractNR1(receivedLine, start_position, row)
+                            If result Then result = ExtractNR1(receivedLine, start_position, column)
                             ' A reply that ends right after the second number carries no layout,
                             ' so the cell is left uninitialized.
-                            If m.Equals(dval.Length) Then result = False
-                            If result Then result = ExtractNR1(dval, m, c2)
-                            If result Then result = ExtractNR1(dval, m, c3)
-                            If result Then line1 = ExtractString(dval, m)
-                            If result Then line2 = ExtractString(dval, m)
-                            ' The units field comes before the text on the wire, so line4 is read
-                            ' before line3.
-                            If result Then line4 = ExtractString(dval, m)
+                            If start_position.Equals(receivedLine.Length) Then result = False
+                            If result Then result = ExtractNR1(receivedLine, start_position, cellSize)
+                            If result Then result = ExtractNR1(receivedLine, start_position, justification)
+                            If result Then colorString = ExtractString(receivedLine, start_position)
+                            If result Then dataPath = ExtractString(receivedLine, start_position)
+                            ' The units field comes before the text on the wire.
+                            If result Then showUnits = ExtractString(receivedLine, start_position)
                             If result Then
-                                If m.Equals(dval.Length) Then
-                                    line3 = ""
+                                If start_position.Equals(receivedLine.Length) Then
+                                    cellText = ""
                                 Else
                                     ' Text is kept untrimmed so leading and trailing spaces stay
                                     ' in the cell. A reply that ends after the units field gives
                                     ' empty text.
-                                    line3 = ExtractStringNoTrim(dval, m)
+                                    cellText = ExtractStringNoTrim(receivedLine, start_position)
                                 End If
                             End If
 
                             If result Then
                                 ' Size is 1-based in the reply and 0-based in the enum, so a reply
                                 ' size of 3 is stored as Size value 2.
-                                Cell.ContainedObject.ObjectSize = CType(c2 - 1, DataTypeObject.Size)
-                                Cell.ContainedObject.TextJustification = CType(c3, DataTypeObject.Justification)
+                                Cell.ContainedObject.ObjectSize = CType(cellSize - 1, DataTypeObject.Size)
+                                Cell.ContainedObject.TextJustification = CType(justification, DataTypeObject.Justification)
 
-                                Dim red, green, blue, blank As Integer
+                                Dim colorPosition, red, green, blue As Integer
+                                colorPosition = 0
                                 red = 0
                                 green = 0
                                 blue = 0
-                                blank = 0
 
                                 ' Each colon parse overwrites result, and nothing checks it before
                                 ' Exit While, so a color field that fails to parse does not reject
                                 ' the cell.
-                                result = ExtractNR1Colon(line1, red, green)
-                                result = ExtractNR1Colon(line1, red, blue)
-                                result = ExtractNR1Colon(line1, red, blank)
+                                result = ExtractNR1Colon(colorString, colorPosition, red)
+                                result = ExtractNR1Colon(colorString, colorPosition, green)
+                                result = ExtractNR1Colon(colorString, colorPosition, blue)
                                 ' The three-argument FromArgb takes red, green and blue, each 0 to
                                 ' 255. A value outside that range throws ArgumentException and
                                 ' ends the import in the Catch.
-                                Cell.ContainedObject.Color = Color.FromArgb(green, blue, blank)
+                                Cell.ContainedObject.Color = Color.FromArgb(red, green, blue)
 
                                 ' A non-empty data field makes the cell show live data. The units
                                 ' field must then be numeric, or CType throws and the whole import
                                 ' stops in the Catch.
-                                If Not String.IsNullOrEmpty(line2) Then
+                                If Not String.IsNullOrEmpty(dataPath) Then
                                     Cell.ContainedObject.DataType = DataTypeObject.DataTypes.Data
-                                    Cell.ContainedObject.ReadData = line2
-                                    Cell.ContainedObject.ShowUnits = CType(line4, Integer)
+                                    Cell.ContainedObject.ReadData = dataPath
+                                    Cell.ContainedObject.ShowUnits = CType(showUnits, Integer)
                                 Else
                                     Cell.ContainedObject.DataType = DataTypeObject.DataTypes.Text
                                 End If
-                                Cell.ContainedObject.Text = line3
+                                Cell.ContainedObject.Text = cellText
                                 Cell.ContainedObject.isInitialized = True
 
                                 Exit While
@@ -148,33 +147,33 @@ Partial Public Class Form1
             End Try
 
         ElseIf overall_status = ENET_CONNECTED_STATUS Then
-            numchars = dbuf.Length
+            numchars = transmitString.Length
             If numchars = 0 Then
                 Exit Sub
             End If
             ' For ASCII one character is one byte, so numchars + 1 bytes covers the query plus the
             ' trailing line feed.
-            wr_buf = Encoding.ASCII.GetBytes(dbuf + vbLf)
+            wr_buf = Encoding.ASCII.GetBytes(transmitString + vbLf)
             Try
                 enet_socket.GetStream().Write(wr_buf, 0, numchars + 1)
                 Thread.Sleep(10)
-                ' If nothing has arrived after 10 ms, dval stays empty. The Substring below then
-                ' throws, and the Catch reports it and disconnects.
+                ' If nothing has arrived after 10 ms, receivedLine stays empty. The Substring below
+                ' then throws, and the Catch reports it and disconnects.
                 If enet_socket.Client.Available Then
                     ReDim rd_buf(5000)
                     enet_socket.Client.Receive(rd_buf)
                     ' The whole 5001-byte buffer is decoded, trailing zero bytes included. Only
                     ' the leading characters are compared.
-                    dval = New String(System.Text.Encoding.ASCII.GetChars(rd_buf))
+                    receivedLine = New String(System.Text.Encoding.ASCII.GetChars(rd_buf))
                 End If
 
-                If dval.Substring(0, 8) = "DORLETIX" Or dval.Substring(0, 7) = "TORBEVO" Then
+                If receivedLine.Substring(0, 8) = "DORLETIX" Or receivedLine.Substring(0, 7) = "TORBEVO" Then
                     ''Recognized instrument. Send Command
                     NewCells()
 
                     For Each Cell In Cells
 
-                        dval = ""
+                        receivedLine = ""
                         wr_buf = Encoding.ASCII.GetBytes("CUSTOM?," + Cell.Row.ToString + "," + Cell.Column.ToString + vbLf)
                         ' The byte count equals the string length only because every character is
                         ' ASCII.
@@ -183,7 +182,7 @@ Partial Public Class Form1
                         Thread.Sleep(10)
 
                         ' The two sleeps give 20 ms before Available is checked. With nothing
-                        ' pending, dval stays empty and the cell is skipped.
+                        ' pending, receivedLine stays empty and the cell is skipped.
                         Thread.Sleep(10)
                         If enet_socket.Client.Available Then
                             ReDim rd_buf(10000)
@@ -191,62 +190,62 @@ Partial Public Class Form1
                             ' Only the bytes actually received are decoded, so a short reply
                             ' carries no zero padding.
                             numchars = enet_socket.Client.Receive(rd_buf)
-                            dval = New String(System.Text.Encoding.ASCII.GetChars(rd_buf, 0, numchars))
+                            receivedLine = New String(System.Text.Encoding.ASCII.GetChars(rd_buf, 0, numchars))
                         End If
 
-                        dval = dval.Replace(vbNewLine, "")
+                        receivedLine = receivedLine.Replace(vbNewLine, "")
 
-                        result = dval.Length > 0
-                        m = 0
+                        result = receivedLine.Length > 0
+                        start_position = 0
                         While result
-                            m = 0
+                            start_position = 0
 
                             name = "CUSTOM"
-                            line1 = ""
-                            line2 = ""
-                            line3 = ""
-                            line4 = ""
+                            colorString = ""
+                            dataPath = ""
+                            cellText = ""
+                            showUnits = ""
 
-                            If result Then result = String.Equals(name, ExtractString(dval, m))
-                            If result Then result = ExtractNR1(dval, m, c7)
-                            If result Then result = ExtractNR1(dval, m, c1)
-                            If m.Equals(dval.Length) Then result = False
-                            If result Then result = ExtractNR1(dval, m, c2)
-                            If result Then result = ExtractNR1(dval, m, c3)
-                            If result Then line1 = ExtractString(dval, m)
-                            If result Then line2 = ExtractString(dval, m)
-                            If result Then line4 = ExtractString(dval, m)
+                            If result Then result = String.Equals(name, ExtractString(receivedLine, start_position))
+                            If result Then result = ExtractNR1(receivedLine, start_position, row)
+                            If result Then result = ExtractNR1(receivedLine, start_position, column)
+                            If start_position.Equals(receivedLine.Length) Then result = False
+                            If result Then result = ExtractNR1(receivedLine, start_position, cellSize)
+                            If result Then result = ExtractNR1(receivedLine, start_position, justification)
+                            If result Then colorString = ExtractString(receivedLine, start_position)
+                            If result Then dataPath = ExtractString(receivedLine, start_position)
+                            If result Then showUnits = ExtractString(receivedLine, start_position)
                             If result Then
-                                If m.Equals(dval.Length) Then
-                                    line3 = ""
+                                If start_position.Equals(receivedLine.Length) Then
+                                    cellText = ""
                                 Else
-                                    line3 = ExtractStringNoTrim(dval, m)
+                                    cellText = ExtractStringNoTrim(receivedLine, start_position)
                                 End If
                             End If
 
                             If result Then
-                                Cell.ContainedObject.ObjectSize = CType(c2 - 1, DataTypeObject.Size)
-                                Cell.ContainedObject.TextJustification = CType(c3, DataTypeObject.Justification)
+                                Cell.ContainedObject.ObjectSize = CType(cellSize - 1, DataTypeObject.Size)
+                                Cell.ContainedObject.TextJustification = CType(justification, DataTypeObject.Justification)
 
-                                Dim red, green, blue, blank As Integer
+                                Dim colorPosition, red, green, blue As Integer
+                                colorPosition = 0
                                 red = 0
                                 green = 0
                                 blue = 0
-                                blank = 0
 
-                                result = ExtractNR1Colon(line1, red, green)
-                                result = ExtractNR1Colon(line1, red, blue)
-                                result = ExtractNR1Colon(line1, red, blank)
-                                Cell.ContainedObject.Color = Color.FromArgb(green, blue, blank)
+                                result = ExtractNR1Colon(colorString, colorPosition, red)
+                                result = ExtractNR1Colon(colorString, colorPosition, green)
+                                result = ExtractNR1Colon(colorString, colorPosition, blue)
+                                Cell.ContainedObject.Color = Color.FromArgb(red, green, blue)
 
-                                If Not String.IsNullOrEmpty(line2) Then
+                                If Not String.IsNullOrEmpty(dataPath) Then
                                     Cell.ContainedObject.DataType = DataTypeObject.DataTypes.Data
-                                    Cell.ContainedObject.ReadData = line2
-                                    Cell.ContainedObject.ShowUnits = CType(line4, Integer)
+                                    Cell.ContainedObject.ReadData = dataPath
+                                    Cell.ContainedObject.ShowUnits = CType(showUnits, Integer)
                                 Else
                                     Cell.ContainedObject.DataType = DataTypeObject.DataTypes.Text
                                 End If
-                                Cell.ContainedObject.Text = line3
+                                Cell.ContainedObject.Text = cellText
                                 Cell.ContainedObject.isInitialized = True
 
                                 Exit While
@@ -270,81 +269,79 @@ Partial Public Class Form1
             End Try
 
         ElseIf overall_status = GPIB_CONNECTED_STATUS Then
-            If dbuf.Length = 0 Then
+            If transmitString.Length = 0 Then
                 Exit Sub
             End If
 
             Try
-                gpib_device.Write(dbuf)
+                gpib_device.Write(transmitString)
                 ' Reads up to 20000 bytes for the identity reply.
-                dval = gpib_device.ReadString(20000)
+                receivedLine = gpib_device.ReadString(20000)
 
-                If dval.Substring(0, 8) = "DORLETIX" Or dval.Substring(0, 7) = "TORBEVO" Then
+                If receivedLine.Substring(0, 8) = "DORLETIX" Or receivedLine.Substring(0, 7) = "TORBEVO" Then
                     ''Recognized instrument. Send Command
                     NewCells()
 
                     For Each Cell In Cells
 
-                        dval = ""
+                        receivedLine = ""
                         gpib_device.Write("CUSTOM?," + Cell.Row.ToString + "," + Cell.Column.ToString + vbLf)
                         Thread.Sleep(10)
 
-                        dval = gpib_device.ReadString(20000)
-                        dval = dval.Replace(vbNewLine, "")
+                        receivedLine = gpib_device.ReadString(20000)
+                        receivedLine = receivedLine.Replace(vbNewLine, "")
 
-                        result = dval.Length > 0
-                        m = 0
+                        result = receivedLine.Length > 0
+                        start_position = 0
                         While result
-                            m = 0
+                            start_position = 0
 
                             name = "CUSTOM"
-                            line1 = ""
-                            line2 = ""
-                            line3 = ""
-                            line4 = ""
+                            colorString = ""
+                            dataPath = ""
+                            cellText = ""
+                            showUnits = ""
 
-                            If result Then result = String.Equals(name, ExtractString(dval, m))
-                            ' Different variables are used here, but the fields are in the same
-                            ' positions: size is the third number and justification the fourth.
-                            If result Then result = ExtractNR1(dval, m, c5)
-                            If result Then result = ExtractNR1(dval, m, c1)
-                            If m.Equals(dval.Length) Then result = False
-                            If result Then result = ExtractNR1(dval, m, c6)
-                            If result Then result = ExtractNR1(dval, m, c2)
-                            If result Then line1 = ExtractString(dval, m)
-                            If result Then line2 = ExtractString(dval, m)
-                            If result Then line4 = ExtractString(dval, m)
+                            If result Then result = String.Equals(name, ExtractString(receivedLine, start_position))
+                            If result Then result = ExtractNR1(receivedLine, start_position, row)
+                            If result Then result = ExtractNR1(receivedLine, start_position, column)
+                            If start_position.Equals(receivedLine.Length) Then result = False
+                            If result Then result = ExtractNR1(receivedLine, start_position, cellSize)
+                            If result Then result = ExtractNR1(receivedLine, start_position, justification)
+                            If result Then colorString = ExtractString(receivedLine, start_position)
+                            If result Then dataPath = ExtractString(receivedLine, start_position)
+                            If result Then showUnits = ExtractString(receivedLine, start_position)
                             If result Then
-                                If m.Equals(dval.Length) Then
-                                    line3 = ""
+                                If start_position.Equals(receivedLine.Length) Then
+                                    cellText = ""
                                 Else
-                                    line3 = ExtractStringNoTrim(dval, m)
+                                    cellText = ExtractStringNoTrim(receivedLine, start_position)
                                 End If
                             End If
 
                             If result Then
-                                Cell.ContainedObject.ObjectSize = CType(c6 - 1, DataTypeObject.Size)
-                                Cell.ContainedObject.TextJustification = CType(c2, DataTypeObject.Justification)
+                                Cell.ContainedObject.ObjectSize = CType(cellSize - 1, DataTypeObject.Size)
+                                Cell.ContainedObject.TextJustification = CType(justification, DataTypeObject.Justification)
 
-                                Dim red, green, blue, blank As Integer
+                                Dim colorPosition, red, green, blue As Integer
+                                colorPosition = 0
                                 red = 0
                                 green = 0
                                 blue = 0
-                                blank = 0
 
-                                result = ExtractNR1Colon(line1, red, green)
-                                result = ExtractNR1Colon(line1, red, blue)
-                                result = ExtractNR1Colon(line1, red, blank)
-                                Cell.ContainedObject.Color = Color.FromArgb(green, blue, blank)
+                                result = ExtractNR1Colon(colorString, colorPosition, red)
+                                result = ExtractNR1Colon(colorString, colorPosition, green)
+                                result = ExtractNR1Colon(colorString, colorPosition, blue)
+                                Cell.ContainedObject.Color = Color.FromArgb(red, green, blue)
 
-                                If Not String.IsNullOrEmpty(line2) Then
+                                If Not String.IsNullOrEmpty(dataPath) Then
                                     Cell.ContainedObject.DataType = DataTypeObject.DataTypes.Data
-                                    Cell.ContainedObject.ReadData = line2
-                                    Cell.ContainedObject.ShowUnits = CType(line4, Integer)
+                                    Cell.ContainedObject.ReadData = dataPath
+                                    Cell.ContainedObject.ShowUnits = CType(showUnits, Integer)
                                 Else
                                     Cell.ContainedObject.DataType = DataTypeObject.DataTypes.Text
                                 End If
-                                Cell.ContainedObject.Text = line3
+                                Cell.ContainedObject.Text = cellText
                                 Cell.ContainedObject.isInitialized = True
 
                                 Exit While
@@ -368,10 +365,10 @@ Partial Public Class Form1
             End Try
 
         ElseIf overall_status = USB_CONNECTED_STATUS Then
-            dval = ""
+            receivedLine = ""
             ' Identity reply chunks are gathered until a read returns no bytes. That happens after
             ' the 100 ms read timeout set in ButtonImportFromPA900_Click.
-            send_usb_line(dbuf + vbLf)
+            send_usb_line(transmitString + vbLf)
             Try
                 Dim noMoreData As Boolean
                 noMoreData = False
@@ -383,19 +380,19 @@ Partial Public Class Form1
                     SLAB_CP2110.HidUart_Read(usbdevice, rdbuf, CUInt(10000), response)
                     numchars = CInt(response)
                     If numchars > 0 Then
-                        dval = dval + New String(System.Text.Encoding.ASCII.GetChars(rdbuf)) + SerialPort1.NewLine
+                        receivedLine = receivedLine + New String(System.Text.Encoding.ASCII.GetChars(rdbuf)) + SerialPort1.NewLine
                     Else
                         noMoreData = True
                     End If
                 End While
 
-                If dval.Substring(0, 8) = "DORLETIX" Or dval.Substring(0, 7) = "TORBEVO" Then
+                If receivedLine.Substring(0, 8) = "DORLETIX" Or receivedLine.Substring(0, 7) = "TORBEVO" Then
                     ''Recognized instrument. Send Command
                     NewCells()
 
                     For Each Cell In Cells
 
-                        dval = ""
+                        receivedLine = ""
                         send_usb_line("CUSTOM?," + Cell.Row.ToString + "," + Cell.Column.ToString + vbLf)
 
                         Thread.Sleep(10)
@@ -408,82 +405,82 @@ Partial Public Class Form1
                             Dim rdbuf As Byte() = New Byte(1) {}
                             Dim line_buf As Byte() = New Byte(1000) {}
                             Dim bytes_read As Integer = 0
-                            Dim i2 As Integer = 0
+                            Dim line_index As Integer = 0
                             Do
                                 Dim response As UInt32 = CUInt(numchars)
                                 SLAB_CP2110.HidUart_Read(usbdevice, rdbuf, CUInt(1), response)
                                 numchars = CInt(response)
                                 If numchars <> 0 Then
-                                    line_buf(i2) = rdbuf(0)
-                                    i2 += 1
+                                    line_buf(line_index) = rdbuf(0)
+                                    line_index += 1
                                 End If
                                 bytes_read += 1
-                            Loop While rdbuf(0) <> 10 And numchars <> 0 And i2 < line_buf.Length
-                            dval = New String(System.Text.Encoding.ASCII.GetChars(line_buf, 0, bytes_read))
+                            Loop While rdbuf(0) <> 10 And numchars <> 0 And line_index < line_buf.Length
+                            receivedLine = New String(System.Text.Encoding.ASCII.GetChars(line_buf, 0, bytes_read))
                         Else
                             ' With no device handle, the Replace below throws and the Catch
                             ' reports a connection error.
-                            dval = Nothing
+                            receivedLine = Nothing
                         End If
 
-                        dval = dval.Replace(vbNewLine, "")
+                        receivedLine = receivedLine.Replace(vbNewLine, "")
 
-                        result = dval.Length > 0
-                        m = 0
+                        result = receivedLine.Length > 0
+                        start_position = 0
                         While result
-                            m = 0
+                            start_position = 0
 
                             name = "CUSTOM"
-                            line1 = ""
-                            line2 = ""
-                            line3 = ""
-                            line4 = ""
+                            colorString = ""
+                            dataPath = ""
+                            cellText = ""
+                            showUnits = ""
 
-                            If result Then result = String.Equals(name, ExtractString(dval, m))
-                            If result Then result = ExtractNR1(dval, m, c7)
-                            If result Then result = ExtractNR1(dval, m, c1)
+                            If result Then result = String.Equals(name, ExtractString(receivedLine, start_position))
+                            If result Then result = ExtractNR1(receivedLine, start_position, row)
+                            If result Then result = ExtractNR1(receivedLine, start_position, column)
                             ' Jumping here leaves result True, so this cell is skipped without
                             ' failing the import.
-                            If m.Equals(dval.Length) Then GoTo BAILOUT
-                            If result Then result = ExtractNR1(dval, m, c8)
-                            If result Then result = ExtractNR1(dval, m, c2)
-                            If result Then line1 = ExtractString(dval, m)
-                            If result Then line2 = ExtractString(dval, m)
-                            If result Then line4 = ExtractString(dval, m)
+                            If start_position.Equals(receivedLine.Length) Then GoTo BAILOUT
+                            If result Then result = ExtractNR1(receivedLine, start_position, cellSize)
+                            If result Then result = ExtractNR1(receivedLine, start_position, justification)
+                            If result Then colorString = ExtractString(receivedLine, start_position)
+                            If result Then dataPath = ExtractString(receivedLine, start_position)
+                            If result Then showUnits = ExtractString(receivedLine, start_position)
                             If result Then
-                                If m.Equals(dval.Length) Then
-                                    line3 = ""
+                                If start_position.Equals(receivedLine.Length) Then
+                                    cellText = ""
                                 Else
-                                    line3 = ExtractStringNoTrim(dval, m)
+                                    cellText = ExtractStringNoTrim(receivedLine, start_position)
                                 End If
                             End If
 
                             If result Then
-                                Cell.ContainedObject.ObjectSize = CType(c8 - 1, DataTypeObject.Size)
-                                Cell.ContainedObject.TextJustification = CType(c2, DataTypeObject.Justification)
+                                Cell.ContainedObject.ObjectSize = CType(cellSize - 1, DataTypeObject.Size)
+                                Cell.ContainedObject.TextJustification = CType(justification, DataTypeObject.Justification)
 
-                                Dim red, green, blue, blank As Integer
+                                Dim colorPosition, red, green, blue As Integer
+                                colorPosition = 0
                                 red = 0
                                 green = 0
                                 blue = 0
-                                blank = 0
 
                                 ' The last colon parse sets result, and the check after BAILOUT
                                 ' tests it, so a color field that fails here aborts the USB
                                 ' import.
-                                result = ExtractNR1Colon(line1, red, green)
-                                result = ExtractNR1Colon(line1, red, blue)
-                                result = ExtractNR1Colon(line1, red, blank)
-                                Cell.ContainedObject.Color = Color.FromArgb(green, blue, blank)
+                                result = ExtractNR1Colon(colorString, colorPosition, red)
+                                result = ExtractNR1Colon(colorString, colorPosition, green)
+                                result = ExtractNR1Colon(colorString, colorPosition, blue)
+                                Cell.ContainedObject.Color = Color.FromArgb(red, green, blue)
 
-                                If Not String.IsNullOrEmpty(line2) Then
+                                If Not String.IsNullOrEmpty(dataPath) Then
                                     Cell.ContainedObject.DataType = DataTypeObject.DataTypes.Data
-                                    Cell.ContainedObject.ReadData = line2
-                                    Cell.ContainedObject.ShowUnits = CType(line4, Integer)
+                                    Cell.ContainedObject.ReadData = dataPath
+                                    Cell.ContainedObject.ShowUnits = CType(showUnits, Integer)
                                 Else
                                     Cell.ContainedObject.DataType = DataTypeObject.DataTypes.Text
                                 End If
-                                Cell.ContainedObject.Text = line3
+                                Cell.ContainedObject.Text = cellText
                                 Cell.ContainedObject.isInitialized = True
 
                                 Exit While

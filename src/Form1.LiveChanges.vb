@@ -21,7 +21,7 @@ Partial Public Class Form1
     ''' Field1 to Field5 are filled in order, and clearing an earlier field also clears the later
     ''' ones that depend on it.
     ''' </summary>
-    Private Structure def
+    Private Structure DataDef
         Public Field1 As String
         Public Field2 As String
         Public Field3 As String

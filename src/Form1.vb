@@ -64,7 +64,7 @@ Partial Public Class Form1
     Dim whitech() As Char = {" "c, ControlChars.Tab}
     Dim lfcrch() As Char = {ControlChars.Lf, ControlChars.Cr}
 
-    Dim holderDef As def
+    Dim holderDef As DataDef
 
 #End Region
 

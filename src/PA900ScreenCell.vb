@@ -466,10 +466,10 @@ Public Class PA900ScreenCell
 
         Select Case ContainedObject.TextJustification
             Case (DataTypeObject.Justification.Left)
-                Dim square = CellText.Font.Size
+                Dim fontSize = CellText.Font.Size
                 ' Font.Size is a Single, so ranges are used to match the 16, 22, 28 and 36 point
                 ' sizes set above. If no size matched, no offset is applied.
-                Select Case square
+                Select Case fontSize
                     Case 15 To 17
                         ' The point values are converted to Integer with banker's rounding. For
                         ' example, a height of 50 and a font height of 41 give 4.5 - 1 = 3.5,
@@ -484,8 +484,8 @@ Public Class PA900ScreenCell
                 End Select
 
             Case (DataTypeObject.Justification.Center)
-                Dim square = CellText.Font.Size
-                Select Case square
+                Dim fontSize = CellText.Font.Size
+                Select Case fontSize
                     Case 15 To 17
                         ' CellText.Width is read here, before the label is resized to the cell
                         ' further down.
@@ -499,8 +499,8 @@ Public Class PA900ScreenCell
                 End Select
 
             Case (DataTypeObject.Justification.Right)
-                Dim square = CellText.Font.Size
-                Select Case square
+                Dim fontSize = CellText.Font.Size
+                Select Case fontSize
                     Case 15 To 17
                         CenterPoint.Offset(Me.Width - CellText.Width, (Me.Height - CellText.Font.Height) / 2 - 1)
                     Case 21 To 23

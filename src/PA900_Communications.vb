@@ -403,7 +403,7 @@ Public Class PA900_Communications
     End Sub
 
     Private Sub RadioButtonUSB_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButtonUSB.CheckedChanged
-        Dim d As System.Text.StringBuilder
+        Dim deviceString As System.Text.StringBuilder
         Dim i As Integer
         Dim numdevs As Integer = Nothing
 
@@ -413,10 +413,10 @@ Public Class PA900_Communications
         SLAB_CP2110.HidUart_GetNumDevices(numdevs, &H10C4, &H8835)
         If numdevs > 0 Then
             For i = 1 To numdevs
-                d = New System.Text.StringBuilder(300)
+                deviceString = New System.Text.StringBuilder(300)
                 ' Devices are numbered from 0 here while the loop counts from 1.
-                SLAB_CP2110.HidUart_GetString(i - 1, &H10C4, &H8835, d, 4)
-                ComboBoxUSB.Items.Add(d.ToString)
+                SLAB_CP2110.HidUart_GetString(i - 1, &H10C4, &H8835, deviceString, 4)
+                ComboBoxUSB.Items.Add(deviceString.ToString)
             Next
             ComboBoxUSB.SelectedIndex = 0
         End If
