@@ -190,7 +190,7 @@ down:
                     ' Objects with ObjectSize below 2 step one row, 4 slots. Larger ones step two
                     ' rows, 8 slots, since they are taken to cover the row below. Example: i = 10
                     ' checks 13, else 14; at ObjectSize 2 it checks 17, else 18.
-                    If Cells(i).ContainedObject.ObjectSize < 2 = True Then
+                    If Cells(i).ContainedObject.ObjectSize < 2 Then
                         If i <= 49 Then
                             ' i+3 is one row down and one slot left; ObjectSize above 0 there is
                             ' taken to cover the slot straight below, so that object is selected.
@@ -304,24 +304,24 @@ leftKey:
                         ' neither is large enough to be taken as covering i-1, the plain neighbour
                         ' i-1 is selected. Example: i = 11 checks 9 and 5, else 10.
                         If Cells(i - 2).ContainedObject.ObjectSize <= 0 And Cells(i - 6).ContainedObject.ObjectSize <= 1 Then
-                            Cells((i - 1)).isActivated = True
-                            Cells((i - 1)).BackColor = Color.FromKnownColor(KnownColor.MenuHighlight)
+                            Cells(i - 1).isActivated = True
+                            Cells(i - 1).BackColor = Color.FromKnownColor(KnownColor.MenuHighlight)
                             Cells(i).isActivated = False
                             Cells(i).BackColor = Color.Black
                             resetAllControls()
                             GroupBoxTextSize.BringToFront()
-                            setAllControls(Cells((i - 1)))
+                            setAllControls(Cells(i - 1))
                             GroupBoxGetStarted.Visible = False
                             UpdateInProgress = False
                             Return True
-                        ElseIf Cells((i - 2)).ContainedObject.ObjectSize > 0 Then
-                            Cells((i - 2)).isActivated = True
-                            Cells((i - 2)).BackColor = Color.FromKnownColor(KnownColor.MenuHighlight)
+                        ElseIf Cells(i - 2).ContainedObject.ObjectSize > 0 Then
+                            Cells(i - 2).isActivated = True
+                            Cells(i - 2).BackColor = Color.FromKnownColor(KnownColor.MenuHighlight)
                             Cells(i).isActivated = False
                             Cells(i).BackColor = Color.Black
                             resetAllControls()
                             GroupBoxTextSize.BringToFront()
-                            setAllControls(Cells((i - 2)))
+                            setAllControls(Cells(i - 2))
                             GroupBoxGetStarted.Visible = False
                             UpdateInProgress = False
                             Return True
@@ -340,24 +340,24 @@ leftKey:
                     Else
                         ' For i up to 6 there is no row above to check, so only i-2 decides.
                         If Cells(i - 2).ContainedObject.ObjectSize <= 0 Then
-                            Cells((i - 1)).isActivated = True
-                            Cells((i - 1)).BackColor = Color.FromKnownColor(KnownColor.MenuHighlight)
+                            Cells(i - 1).isActivated = True
+                            Cells(i - 1).BackColor = Color.FromKnownColor(KnownColor.MenuHighlight)
                             Cells(i).isActivated = False
                             Cells(i).BackColor = Color.Black
                             resetAllControls()
                             GroupBoxTextSize.BringToFront()
-                            setAllControls(Cells((i - 1)))
+                            setAllControls(Cells(i - 1))
                             GroupBoxGetStarted.Visible = False
                             UpdateInProgress = False
                             Return True
                         Else
-                            Cells((i - 2)).isActivated = True
-                            Cells((i - 2)).BackColor = Color.FromKnownColor(KnownColor.MenuHighlight)
+                            Cells(i - 2).isActivated = True
+                            Cells(i - 2).BackColor = Color.FromKnownColor(KnownColor.MenuHighlight)
                             Cells(i).isActivated = False
                             Cells(i).BackColor = Color.Black
                             resetAllControls()
                             GroupBoxTextSize.BringToFront()
-                            setAllControls(Cells((i - 2)))
+                            setAllControls(Cells(i - 2))
                             GroupBoxGetStarted.Visible = False
                             UpdateInProgress = False
                             Return True
@@ -389,37 +389,37 @@ rightKey:
                                 ' to the right, so that object is selected instead of i+1.
                                 ' Example: i = 10 checks 7, else 11.
                                 If Cells(i - 3).ContainedObject.ObjectSize > 1 Then
-                                    Cells((i - 3)).isActivated = True
-                                    Cells((i - 3)).BackColor = Color.FromKnownColor(KnownColor.MenuHighlight)
+                                    Cells(i - 3).isActivated = True
+                                    Cells(i - 3).BackColor = Color.FromKnownColor(KnownColor.MenuHighlight)
                                     Cells(i).isActivated = False
                                     Cells(i).BackColor = Color.Black
                                     resetAllControls()
                                     GroupBoxTextSize.BringToFront()
-                                    setAllControls(Cells((i - 3)))
+                                    setAllControls(Cells(i - 3))
                                     GroupBoxGetStarted.Visible = False
                                     UpdateInProgress = False
                                     Return True
                                 Else
-                                    Cells((i + 1)).isActivated = True
-                                    Cells((i + 1)).BackColor = Color.FromKnownColor(KnownColor.MenuHighlight)
+                                    Cells(i + 1).isActivated = True
+                                    Cells(i + 1).BackColor = Color.FromKnownColor(KnownColor.MenuHighlight)
                                     Cells(i).isActivated = False
                                     Cells(i).BackColor = Color.Black
                                     resetAllControls()
                                     GroupBoxTextSize.BringToFront()
-                                    setAllControls(Cells((i + 1)))
+                                    setAllControls(Cells(i + 1))
                                     GroupBoxGetStarted.Visible = False
                                     UpdateInProgress = False
                                     Return True
 
                                 End If
                             Else
-                                Cells((i + 1)).isActivated = True
-                                Cells((i + 1)).BackColor = Color.FromKnownColor(KnownColor.MenuHighlight)
+                                Cells(i + 1).isActivated = True
+                                Cells(i + 1).BackColor = Color.FromKnownColor(KnownColor.MenuHighlight)
                                 Cells(i).isActivated = False
                                 Cells(i).BackColor = Color.Black
                                 resetAllControls()
                                 GroupBoxTextSize.BringToFront()
-                                setAllControls(Cells((i + 1)))
+                                setAllControls(Cells(i + 1))
                                 GroupBoxGetStarted.Visible = False
                                 UpdateInProgress = False
                                 Return True
@@ -430,13 +430,13 @@ rightKey:
                         ' slots. In column 2 nothing is done and the key is still consumed.
                         Case Else
                             If Not Cells(i).Column = 2 Then
-                                Cells((i + 2)).isActivated = True
-                                Cells((i + 2)).BackColor = Color.FromKnownColor(KnownColor.MenuHighlight)
+                                Cells(i + 2).isActivated = True
+                                Cells(i + 2).BackColor = Color.FromKnownColor(KnownColor.MenuHighlight)
                                 Cells(i).isActivated = False
                                 Cells(i).BackColor = Color.Black
                                 resetAllControls()
                                 GroupBoxTextSize.BringToFront()
-                                setAllControls(Cells((i + 2)))
+                                setAllControls(Cells(i + 2))
                                 GroupBoxGetStarted.Visible = False
                                 UpdateInProgress = False
                                 Return True

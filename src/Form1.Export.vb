@@ -11,7 +11,7 @@ Partial Public Class Form1
     ''' cells. Every outcome ends with disconnect.
     ''' </summary>
     Private Sub send_export_command()
-        Dim receivedLine, transmitString As String, index As Integer, TempCell As PA900ScreenCell
+        Dim receivedLine, transmitString As String, TempCell As PA900ScreenCell
         receivedLine = ""
         transmitString = "*IDN?"
 
@@ -197,7 +197,6 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub send_rs232_line(ByVal cmd_string As String)
         Try
-            Dim maxBuff As Integer = 16
             For n As Integer = 0 To cmd_string.Length - 1
                 Dim msgChar = cmd_string(n)
                 If Not Char.IsControl(msgChar) Then

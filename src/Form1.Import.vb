@@ -377,7 +377,7 @@ Partial Public Class Form1
                     ' The value passed in is overwritten by HidUart_Read with the number of bytes
                     ' read.
                     Dim response As UInt32 = CUInt(numchars)
-                    SLAB_CP2110.HidUart_Read(usbdevice, rdbuf, CUInt(10000), response)
+                    SLAB_CP2110.HidUart_Read(usbdevice, rdbuf, 10000, response)
                     numchars = CInt(response)
                     If numchars > 0 Then
                         receivedLine = receivedLine + New String(System.Text.Encoding.ASCII.GetChars(rdbuf)) + SerialPort1.NewLine
@@ -408,7 +408,7 @@ Partial Public Class Form1
                             Dim line_index As Integer = 0
                             Do
                                 Dim response As UInt32 = CUInt(numchars)
-                                SLAB_CP2110.HidUart_Read(usbdevice, rdbuf, CUInt(1), response)
+                                SLAB_CP2110.HidUart_Read(usbdevice, rdbuf, 1, response)
                                 numchars = CInt(response)
                                 If numchars <> 0 Then
                                     line_buf(line_index) = rdbuf(0)
@@ -580,13 +580,13 @@ BAILOUT:
                 overall_status = USB_CONNECTED_STATUS
                 ' Opens the device at usb_index that matches this vendor and product ID. The
                 ' returned status codes are not checked.
-                SLAB_CP2110.HidUart_Open(usbdevice, CUInt(usb_index), &H10C4, &H8835)
+                SLAB_CP2110.HidUart_Open(usbdevice, usb_index, &H10C4, &H8835)
                 ' 115200 baud, 8 data bits, no parity, short stop bit and RTS/CTS flow control.
                 ' These must match the instrument's UART.
                 SLAB_CP2110.HidUart_SetUartConfig(usbdevice, 115200, HID_UART_DATA_BITS.HID_UART_EIGHT_DATA_BITS, HID_UART_PARITY.HID_UART_NO_PARITY, HID_UART_STOP_BITS.HID_UART_SHORT_STOP_BIT, HID_UART_FLOW_CONTROL.HID_UART_RTS_CTS_FLOW_CONTROL)
                 ' 100 ms read and 1000 ms write timeouts. The short read timeout is what ends both
                 ' USB read loops in send_import_command.
-                SLAB_CP2110.HidUart_SetTimeouts(usbdevice, CUInt(100), CUInt(1000))
+                SLAB_CP2110.HidUart_SetTimeouts(usbdevice, 100, 1000)
 
                 send_import_command()
             Else

@@ -520,7 +520,7 @@ Partial Public Class Form1
             If usb_dev_str <> "" Then
                 overall_status = USB_CONNECTED_STATUS
                 ' Opens device number usb_index, matched by the given vendor and product IDs.
-                Dim x = SLAB_CP2110.HidUart_Open(usbdevice, usb_index, &H10C4, &H8835)
+                SLAB_CP2110.HidUart_Open(usbdevice, usb_index, &H10C4, &H8835)
                 ' 115200 baud.
                 SLAB_CP2110.HidUart_SetUartConfig(usbdevice, 115200, HID_UART_DATA_BITS.HID_UART_EIGHT_DATA_BITS, HID_UART_PARITY.HID_UART_NO_PARITY, HID_UART_STOP_BITS.HID_UART_SHORT_STOP_BIT, HID_UART_FLOW_CONTROL.HID_UART_RTS_CTS_FLOW_CONTROL)
                 ' Read timeout 100 ms, write timeout 1000 ms.
@@ -547,7 +547,7 @@ Partial Public Class Form1
         ElseIf overall_status = GPIB_CONNECTED_STATUS Then
             gpib_device.Dispose()
         ElseIf overall_status = USB_CONNECTED_STATUS Then
-            Dim x = SLAB_CP2110.HidUart_Close(usbdevice)
+            SLAB_CP2110.HidUart_Close(usbdevice)
         End If
         overall_status = NOT_CONNECTED_STATUS
     End Sub

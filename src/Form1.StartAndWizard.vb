@@ -266,10 +266,9 @@ Partial Public Class Form1
         GroupBoxDataText.BringToFront()
     End Sub
     Private Sub ButtonTextSizeNext_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonTextSizeNext.Click
-        Dim trueMe As Boolean = True 'This is for code clarity.
         ' Select Case True runs the first case whose Checked is True, checked in order. Case Else
         ' means no size was picked, so the wizard stays on this page.
-        Select Case trueMe
+        Select Case True
             Case RadioButtonTextSizeSml.Checked
                 HolderCell.ContainedObject.ObjectSize = DataTypeObject.Size.Sml
                 GroupBoxTextJustification.BringToFront()
@@ -290,8 +289,7 @@ Partial Public Class Form1
         GroupBoxDataText.BringToFront()
     End Sub
     Private Sub ButtonField1Next_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonField1Next.Click
-        Dim trueMe As Boolean = True
-        Select Case trueMe
+        Select Case True
             Case RadioButtonField1Sel1.Checked
                 holderDef.Field1 = RadioButtonField1Sel1.Text
                 UpdateDataDef()
@@ -376,8 +374,7 @@ Partial Public Class Form1
         GroupBoxField1.BringToFront()
     End Sub
     Private Sub ButtonField2Next_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonField2Next.Click
-        Dim trueMe As Boolean = True
-        Select Case trueMe
+        Select Case True
             Case RadioButtonField2Sel1.Checked
                 ' The NumericUpDown value is added directly after the button text with no
                 ' separator. Field3 is cleared because this choice skips the Field3 page and goes

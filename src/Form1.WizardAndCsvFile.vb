@@ -408,7 +408,7 @@ Partial Public Class Form1
         Return success
     End Function
 
-    'This reads an NR1 from the MDB file. Just an integer
+    'This reads an NR1 from the CSV file. Just an integer
     Private Function ExtractNR1(ByVal file_string As String, ByRef field_start As Integer, ByRef result As Integer) As Boolean
         Dim result_string As String = ExtractString(file_string, field_start)
         ' TryParse uses the current culture and sets result to 0 when it fails.
@@ -420,14 +420,14 @@ Partial Public Class Form1
         Return Integer.TryParse(result_string, result)
     End Function
 
-    'This reads an NR3 from the MDB file. Just an float
+    'This reads an NR3 from the CSV file. Just a float
     Private Function ExtractNR3(ByVal file_string As String, ByRef field_start As Integer, ByRef result As Single) As Boolean
         Dim result_string As String = ExtractString(file_string, field_start)
         ' Parses with the current culture, the same way PlaceNR3 writes.
         Return Single.TryParse(result_string, result)
     End Function
 
-    ' Place a string in the mdb file.
+    ' Place a string in the CSV file.
     Private Sub PlaceString(ByRef stream As StreamWriter, ByVal text As String, ByVal is_last As Boolean)
         ' Write out the text.
         If is_last Then

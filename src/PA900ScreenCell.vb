@@ -14,7 +14,6 @@ Public Class PA900ScreenCell
     Public ToolTipText As String = ""
 
     Private deltax As Integer = 0, deltay As Integer = 0
-    Private lastx As Integer = 0, lasty As Integer = 0
     Private downx As Integer = 0, downy As Integer = 0
 
     Private dragsource As DragDropEffects

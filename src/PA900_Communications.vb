@@ -71,7 +71,6 @@ Public Class PA900_Communications
     End Sub
 
     Private Sub send_rs232_line(ByVal cmd_string As String)
-        Dim max_length As Integer = 16
         Dim i As Integer
 
         Try
