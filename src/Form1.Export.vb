@@ -137,22 +137,22 @@ Partial Public Class Form1
 
         ElseIf overall_status = USB_CONNECTED_STATUS Then
 
-            Dim receivedBytes As Integer, flag As Boolean
+            Dim receivedBytes As Integer, noMoreData As Boolean
             receivedLine = ""
             send_usb_line(transmitString & vbLf)
             Try
-                flag = False
+                noMoreData = False
                 ' Keeps reading until a read returns no bytes. Each chunk is appended with
                 ' SerialPort1.NewLine after it. The whole buffer is converted, including unused
                 ' zero bytes.
-                Do Until flag
+                Do Until noMoreData
                     Dim ReturnBuf() As Byte
                     ReDim ReturnBuf(10000)
                     SLAB_CP2110.HidUart_Read(usbdevice, ReturnBuf, 10000, receivedBytes)
                     If receivedBytes > 0 Then
                         receivedLine += (System.Text.ASCIIEncoding.ASCII.GetChars(ReturnBuf)) & SerialPort1.NewLine
                     Else
-                        flag = True
+                        noMoreData = True
                     End If
                 Loop
                 If receivedLine.Substring(0, 8) = "DORLETIX" Or receivedLine.Substring(0, 7) = "TORBEVO" Then

@@ -374,11 +374,8 @@ Partial Public Class Form1
                 noMoreData = False
                 While noMoreData = False
                     Dim rdbuf As Byte() = New Byte(10000) {}
-                    ' The value passed in is overwritten by HidUart_Read with the number of bytes
-                    ' read.
-                    Dim response As UInt32 = CUInt(numchars)
-                    SLAB_CP2110.HidUart_Read(usbdevice, rdbuf, 10000, response)
-                    numchars = CInt(response)
+                    ' HidUart_Read sets numchars to the number of bytes read.
+                    SLAB_CP2110.HidUart_Read(usbdevice, rdbuf, 10000, numchars)
                     If numchars > 0 Then
                         receivedLine = receivedLine + New String(System.Text.Encoding.ASCII.GetChars(rdbuf)) + SerialPort1.NewLine
                     Else
@@ -407,9 +404,7 @@ Partial Public Class Form1
                             Dim bytes_read As Integer = 0
                             Dim line_index As Integer = 0
                             Do
-                                Dim response As UInt32 = CUInt(numchars)
-                                SLAB_CP2110.HidUart_Read(usbdevice, rdbuf, 1, response)
-                                numchars = CInt(response)
+                                SLAB_CP2110.HidUart_Read(usbdevice, rdbuf, 1, numchars)
                                 If numchars <> 0 Then
                                     line_buf(line_index) = rdbuf(0)
                                     line_index += 1

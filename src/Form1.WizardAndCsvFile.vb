@@ -514,7 +514,7 @@ Partial Public Class Form1
                     ' ButtonLoad_Click reads the fields in this order. The size is stored one
                     ' higher than ObjectSize, so ObjectSize 0 is written as 1. Text is written as
                     ' is, with no quoting.
-                    Dim combString As String = "C," + dispCell.Row.ToString() + "," + dispCell.Column.ToString() + "," + CInt(dispCell.ContainedObject.ObjectSize + 1).ToString() + "," + CInt(dispCell.ContainedObject.TextJustification).ToString() + "," + dispCell.ContainedObject.Color.R.ToString() + ":" + dispCell.ContainedObject.Color.G.ToString() + ":" + dispCell.ContainedObject.Color.B.ToString() + "," + dispCell.ContainedObject.ReadData + "," + dispCell.ContainedObject.ShowUnits.ToString() + "," + dispCell.ContainedObject.Text
+                    Dim combString As String = "C," + dispCell.Row.ToString() + "," + dispCell.Column.ToString() + "," + (dispCell.ContainedObject.ObjectSize + 1).ToString() + "," + CInt(dispCell.ContainedObject.TextJustification).ToString() + "," + dispCell.ContainedObject.Color.R.ToString() + ":" + dispCell.ContainedObject.Color.G.ToString() + ":" + dispCell.ContainedObject.Color.B.ToString() + "," + dispCell.ContainedObject.ReadData + "," + dispCell.ContainedObject.ShowUnits.ToString() + "," + dispCell.ContainedObject.Text
                     PlaceString(stream, combString, True)
                 End If
             Next
@@ -575,7 +575,7 @@ Partial Public Class Form1
                 Dim start_position As Integer = 0
                 Dim strid As String = "C"
                 Dim col, row As Integer
-                Dim sizeOf As Integer
+                Dim cellSize As Integer
                 Dim colorString As String = ""
                 Dim DataPath As String = ""
                 Dim ShowUnits As String = ""
@@ -586,7 +586,7 @@ Partial Public Class Form1
                 End If
                 If read_is_good Then read_is_good = ExtractNR1(file_string, start_position, row)
                 If read_is_good Then read_is_good = ExtractNR1(file_string, start_position, col)
-                If read_is_good Then read_is_good = ExtractNR1(file_string, start_position, sizeOf)
+                If read_is_good Then read_is_good = ExtractNR1(file_string, start_position, cellSize)
                 If read_is_good Then read_is_good = ExtractNR1(file_string, start_position, Justification)
                 If read_is_good Then colorString = ExtractString(file_string, start_position)
                 If read_is_good Then DataPath = ExtractString(file_string, start_position)
@@ -602,18 +602,18 @@ Partial Public Class Form1
                     For x = 0 To NumOfCells - 1
                         If Cells(x).Row = row And Cells(x).Column = col Then
                             ' Undoes the +1 added when saving.
-                            Cells(x).ContainedObject.ObjectSize = sizeOf - 1
+                            Cells(x).ContainedObject.ObjectSize = cellSize - 1
                             Cells(x).ContainedObject.TextJustification = Justification
-                            Dim value As Integer = 0
+                            Dim colorPosition As Integer = 0
                             Dim rval As Integer = 0
                             Dim gval As Integer = 0
                             Dim bval As Integer = 0
-                            ' value is the position within colorString; each call moves it past
-                            ' the next colon. A component that fails to parse becomes 0, and
+                            ' Each call moves colorPosition past the next colon in colorString. A
+                            ' component that fails to parse becomes 0, and
                             ' read_is_good keeps only the result of the last call.
-                            read_is_good = ExtractNR1Colon(colorString, value, rval)
-                            read_is_good = ExtractNR1Colon(colorString, value, gval)
-                            read_is_good = ExtractNR1Colon(colorString, value, bval)
+                            read_is_good = ExtractNR1Colon(colorString, colorPosition, rval)
+                            read_is_good = ExtractNR1Colon(colorString, colorPosition, gval)
+                            read_is_good = ExtractNR1Colon(colorString, colorPosition, bval)
                             ' Color.FromArgb throws if any component is outside 0 to 255.
                             Cells(x).ContainedObject.Color = Color.FromArgb(rval, gval, bval)
                             ' An empty data path makes the cell plain text, and its ShowUnits

@@ -176,7 +176,7 @@ Public Class PA900_Communications
                 End Try
             End If
         ElseIf Form1.overall_status = Form1.USB_CONNECTED_STATUS Then
-            Dim more_data_to_read As Boolean
+            Dim noMoreData As Boolean
             Dim byte_array As Byte()
             Dim actual As Integer
 
@@ -185,11 +185,11 @@ Public Class PA900_Communications
             ' The LF is added here because send_usb_line sends the string as given.
             send_usb_line(cmd_string + Chr(10))
             Try
-                more_data_to_read = False
-                ' more_data_to_read turns True on the first read that returns no bytes, which ends
+                noMoreData = False
+                ' noMoreData turns True on the first read that returns no bytes, which ends
                 ' the loop. A reply split across several reads is joined until one read timeout
                 ' passes with nothing.
-                While more_data_to_read = False
+                While noMoreData = False
 
                     byte_array = New Byte(10000) {}
 
@@ -198,7 +198,7 @@ Public Class PA900_Communications
                     If actual > 0 Then
                         response += New String(System.Text.Encoding.ASCII.GetChars(byte_array)) + Form1.SerialPort1.NewLine
                     Else
-                        more_data_to_read = True
+                        noMoreData = True
                     End If
                 End While
 
