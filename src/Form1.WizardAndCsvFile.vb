@@ -609,8 +609,8 @@ Partial Public Class Form1
                             Dim gval As Integer = 0
                             Dim bval As Integer = 0
                             ' Each call moves colorPosition past the next colon in colorString. A
-                            ' component that fails to parse becomes 0, and
-                            ' read_is_good keeps only the result of the last call.
+                            ' component that fails to parse becomes 0, and read_is_good keeps
+                            ' only the result of the last call.
                             read_is_good = ExtractNR1Colon(colorString, colorPosition, rval)
                             read_is_good = ExtractNR1Colon(colorString, colorPosition, gval)
                             read_is_good = ExtractNR1Colon(colorString, colorPosition, bval)
